@@ -1,0 +1,156 @@
+Imports System.Drawing.Drawing2D
+Imports mshtml
+Partial Public Class HtmlFilters
+    Inherits System.Windows.Forms.UserControl
+    ''' <summary>
+    ''' Maps a filter name to the style value for an old DirectX transition filter, e.g.
+    ''' "Microsoft.Fade" gives "progid:DXImageTransform.Microsoft.Fade". Only the filter name is
+    ''' returned; any "filter:" property name or filter parameters are not part of the result. A
+    ''' bare name such as "fade" matches nothing here; only the Cr* names and blendtrans also accept
+    ''' the form without a vendor prefix.
+    ''' </summary>
+    Private Function gethtmlfilter(ByVal fstring As String) As String
+        Dim fstyl As String = Nothing
+        ' Matching ignores case because the input is lowercased first, so "MICROSOFT.FADE" and
+        ' "microsoft.fade" give the same result. Every Case label must stay all lowercase, or it
+        ' can never match. Empty text matches no label and falls through to Nothing.
+        Select Case LCase$(fstring)
+            Case "microsoft.revealtrans"
+                fstyl = "progid:DXImageTransform.Microsoft.RevealTrans"
+            ' Both spellings give the bare name "BlendTrans" with no progid prefix, unlike every
+            ' other entry, including RevealTrans just above.
+            Case "microsoft.blendtrans", "blendtrans"
+                fstyl = "BlendTrans"
+            Case "microsoft.barn"
+                fstyl = "progid:DXImageTransform.Microsoft.Barn"
+            Case "microsoft.blinds"
+                fstyl = "progid:DXImageTransform.Microsoft.Blinds"
+            Case "microsoft.checkerboard"
+                fstyl = "progid:DXImageTransform.Microsoft.CheckerBoard"
+            Case "microsoft.fade"
+                fstyl = "progid:DXImageTransform.Microsoft.Fade"
+            Case "microsoft.gradientwipe"
+                fstyl = "progid:DXImageTransform.Microsoft.GradientWipe"
+            Case "microsoft.inset"
+                fstyl = "progid:DXImageTransform.Microsoft.Inset"
+            Case "microsoft.iris"
+                fstyl = "progid:DXImageTransform.Microsoft.Iris"
+            Case "microsoft.pixelate"
+                fstyl = "progid:DXImageTransform.Microsoft.Pixelate"
+            Case "microsoft.radialwipe"
+                fstyl = "progid:DXImageTransform.Microsoft.RadialWipe"
+            Case "microsoft.randombars"
+                fstyl = "progid:DXImageTransform.Microsoft.RandomBars"
+            Case "microsoft.randomdissolve"
+                fstyl = "progid:DXImageTransform.Microsoft.RandomDissolve"
+            Case "microsoft.slide"
+                fstyl = "progid:DXImageTransform.Microsoft.Slide"
+            Case "microsoft.spiral"
+                fstyl = "progid:DXImageTransform.Microsoft.Spiral"
+            Case "microsoft.stretch"
+                fstyl = "progid:DXImageTransform.Microsoft.Stretch"
+            Case "microsoft.strips"
+                fstyl = "progid:DXImageTransform.Microsoft.Strips"
+            Case "microsoft.wheel"
+                fstyl = "progid:DXImageTransform.Microsoft.Wheel"
+            Case "microsoft.wipe"
+                fstyl = "progid:DXImageTransform.Microsoft.Wipe"
+            Case "microsoft.zigzag"
+                fstyl = "progid:DXImageTransform.Microsoft.Zigzag"
+            ' The result text is returned exactly as written in each branch, with its own casing
+            ' of the prefix and effect name, so callers get these strings unchanged.
+            Case "metacreations.wormhole"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Wormhole"
+            Case "metacreations.water"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Water"
+            Case "metacreations.lightwipe"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.lightwipe"
+            Case "metacreations.vacuum"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Vacuum"
+            Case "metacreations.centercurls"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.CenterCurls"
+            Case "metacreations.colorfade"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.ColorFade"
+            Case "metacreations.burnfilm"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.BurnFilm"
+            Case "metacreations.curtains"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Curtains"
+            Case "metacreations.flowmotion"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.FlowMotion"
+            Case "metacreations.glassblock"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.GlassBlock"
+            Case "metacreations.grid"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Grid"
+            Case "metacreations.lens"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Lens"
+            Case "metacreations.ripple"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Ripple"
+            Case "metacreations.liquid"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Liquid"
+            Case "metacreations.peelabcd"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.PeelABCD"
+            Case "metacreations.curls"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Curls"
+            Case "metacreations.threshold"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Threshold"
+            Case "metacreations.jaws"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Jaws"
+            Case "metacreations.fadewhite"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.FadeWhite"
+            Case "metacreations.rolldown"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.RollDown"
+            Case "metacreations.twister"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Twister"
+            Case "metacreations.pagecurl"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.PageCurl"
+            ' Each Cr* filter accepts both the short name and the vendor-prefixed name. Either
+            ' form gives the same progid string.
+            Case "crbarn", "microsoft.crbarn"
+                fstyl = "progid:DXImageTransform.Microsoft.CrBarn"
+            Case "crblinds", "microsoft.crblinds"
+                fstyl = "progid:DXImageTransform.Microsoft.CrBlinds"
+            Case "crinset", "microsoft.crinset"
+                fstyl = "progid:DXImageTransform.Microsoft.CrInset"
+            Case "criris", "microsoft.criris"
+                fstyl = "progid:DXImageTransform.Microsoft.CrIris"
+            Case "crradialwipe", "microsoft.crradialwipe"
+                fstyl = "progid:DXImageTransform.Microsoft.CrRadialWipe"
+            Case "crslide", "microsoft.crslide"
+                fstyl = "progid:DXImageTransform.Microsoft.CrSlide"
+            Case "crspiral", "microsoft.crspiral"
+                fstyl = "progid:DXImageTransform.Microsoft.CrSpiral"
+            Case "crstretch", "microsoft.crstretch"
+                fstyl = "progid:DXImageTransform.Microsoft.CrStretch"
+            Case "crwheel", "microsoft.crwheel"
+                fstyl = "progid:DXImageTransform.Microsoft.CrWheel"
+            Case "crzigzag", "microsoft.crzigzag"
+                fstyl = "progid:DXImageTransform.Microsoft.CrZigzag"
+            Case "corel.swirl"
+                fstyl = "progid:DXImageTransform.Corel.Swirl"
+            Case "corel.blowntiles"
+                fstyl = "progid:DXImageTransform.Corel.BlownTiles"
+            Case "corel.paintstroke"
+                fstyl = "progid:DXImageTransform.Corel.PaintStroke"
+            Case "corel.panzoom"
+                fstyl = "progid:DXImageTransform.Corel.PanZoom"
+            Case "corel.refractedpanes"
+                fstyl = "progid:DXImageTransform.Corel.RefractedPanes"
+            Case "corel.ripple"
+                fstyl = "progid:DXImageTransform.Corel.Ripple"
+            Case "corel.shapewipe"
+                fstyl = "progid:DXImageTransform.Corel.ShapeWipe"
+            Case "corel.slice"
+                fstyl = "progid:DXImageTransform.Corel.Slice"
+            Case "corel.strips"
+                fstyl = "progid:DXImageTransform.Corel.Strips"
+            Case "corel.windmill"
+                fstyl = "progid:DXImageTransform.Corel.Windmill"
+            Case "corel.windtiles"
+                fstyl = "progid:DXImageTransform.Corel.WindTiles"
+
+        End Select
+        ' Any name not listed returns Nothing rather than an empty string, so callers must test
+        ' for Nothing before they build style text from the result.
+        Return fstyl
+    End Function
+End Class

@@ -1,0 +1,152 @@
+Imports System.Drawing.Imaging
+Imports Microsoft.Win32
+
+Public Class NetUtil
+    Private Const DefMimeType As String = "text/plain"
+    Function GetMimeType(ByVal FileExtension As String) As String
+        Try
+            ' Registry keys under HKCR are extensions with a leading dot, such as ".txt". A
+            ' missing key leaves reg as Nothing, and the call below throws, which the Catch turns
+            ' into the default.
+            Dim reg = Registry.ClassesRoot.OpenSubKey(FileExtension.ToLower)
+            Dim mt = CStr(reg.GetValue("Content Type"))
+
+            If mt Is Nothing Then
+                mt = DefMimeType
+            End If
+
+            Return mt
+        Catch ex As Exception
+            Return DefMimeType
+        End Try
+    End Function
+
+    Public Function Encode(ByVal dec As String) As String
+        Dim bt(dec.Length) As Byte
+        ' ASCII encoding replaces any character above 127 with "?", so only plain ASCII text
+        ' round-trips.
+        bt = System.Text.Encoding.ASCII.GetBytes(dec)
+        Dim enc As String = Convert.ToBase64String(bt)
+        Return enc
+    End Function
+    Public Function EncodeByte(ByVal bt() As Byte) As String
+        Dim enc As String = Convert.ToBase64String(bt)
+        Return enc
+    End Function
+
+    Public Function Decode(ByVal enc As String) As String
+        Dim bt() As Byte = Convert.FromBase64String(enc)
+        ' Bytes above 127 decode to "?", for the same ASCII reason as Encode.
+        Dim dec As String = System.Text.Encoding.ASCII.GetString(bt)
+        Return dec
+    End Function
+
+    Private Function DecodeToByte(ByVal enc As String) As Byte()
+        Dim bt() As Byte = Convert.FromBase64String(enc)
+
+        Return bt
+    End Function
+    ''' <summary>
+    ''' The file must hold base64 text. The result is its ASCII decoding.
+    ''' </summary>
+    Public Function DecodeFile(ByVal srcFile As String) As String
+        Dim fs As New System.IO.StreamReader(srcFile)
+        Dim Data As String
+        Data = fs.ReadToEnd
+        fs.Close()
+        Return Decode(Data)
+    End Function
+
+    ''' <summary>
+    ''' The file is read as text, so binary content does not survive. FileToBase64String reads raw
+    ''' bytes instead.
+    ''' </summary>
+    Public Function EncodeFile(ByVal srcFile As String) As String
+        Dim fs As New System.IO.StreamReader(srcFile)
+        Dim Data As String
+        Data = fs.ReadToEnd
+        fs.Close()
+        fs.Close()
+        Return Encode(Data)
+    End Function
+
+    Public Function FileToBase64String(ByVal path As String) As String
+        Dim buf() As Byte
+        Dim fs As System.IO.FileStream = New System.IO.FileStream(path, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+
+        ' CInt throws OverflowException for files of 2 GB or more. An empty file gives buf(-1), an
+        ' empty array, and the result "".
+        ReDim buf((CInt(fs.Length - 1)))
+        fs.Read(buf, 0, CInt(fs.Length))
+
+        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(buf)
+        FileToBase64String = Convert.ToBase64String(str.ToArray)
+        str.Close()
+    End Function
+    Private Function GetEncoderInfo(ByVal mimeType As String) As ImageCodecInfo
+        Dim j As Integer
+        Dim encoders As ImageCodecInfo()
+        encoders = ImageCodecInfo.GetImageEncoders()
+        For j = 0 To encoders.Length
+            If (encoders(j).MimeType = mimeType) Then
+                Return encoders(j)
+            End If
+        Next
+        Return Nothing
+    End Function
+    Public Function JpgCompressToBase64String(ByVal path As String, ByVal value As Integer) As String
+        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream
+        Dim qual As Imaging.Encoder = Imaging.Encoder.Quality
+        ' Quality is passed to the JPEG encoder as a Long. Values below 10 are rejected before any
+        ' file is opened.
+        If (value < 10) Then Throw New ArgumentException("Compression level must be between 10 and 100")
+        Dim eps As System.Drawing.Imaging.EncoderParameters = New EncoderParameters(1)
+
+        eps.Param(0) = New EncoderParameter(qual, CType(value, Long))
+
+        Dim ici As ImageCodecInfo = GetEncoderInfo("image/jpeg")
+        Try
+            Dim img As System.Drawing.Image = Image.FromFile(path)
+            img.Save(str, ici, eps)
+            Dim buf As String = Convert.ToBase64String(str.ToArray)
+            str.Close()
+            Return buf
+        Catch ex As Exception
+            ' Load or save errors are shown to the user and the caller gets Nothing.
+            MsgBox(ex.Message)
+            Return Nothing
+        End Try
+
+    End Function
+    Public Function ImageToBase64String(ByVal image As System.Drawing.Image, ByVal format As System.Drawing.Imaging.ImageFormat) As String
+        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream
+        image.Save(str, image.RawFormat)
+        ImageToBase64String = Convert.ToBase64String(str.ToArray)
+        str.Close()
+    End Function
+    Public Function IconToBase64String(ByVal image As Icon) As String
+        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream
+        image.Save(str)
+        IconToBase64String = Convert.ToBase64String(str.ToArray)
+        str.Close()
+    End Function
+    Public Function ImageFromBase64String(ByVal base64 As String) As System.Drawing.Image
+        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
+        Dim img As System.Drawing.Image = System.Drawing.Image.FromStream(str)
+        str.Close()
+        Return img
+    End Function
+    Public Function IconFromBase64String(ByVal base64 As String) As System.Drawing.Icon
+        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
+        Dim img As New Icon(str)
+        str.Close()
+        Return img
+    End Function
+    Public Function CursorFromBase64String(ByVal base64 As String) As Windows.Forms.Cursor
+        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
+        Dim img As New Cursor(str)
+        str.Close()
+        Return img
+    End Function
+
+End Class

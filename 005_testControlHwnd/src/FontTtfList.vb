@@ -1,0 +1,51 @@
+Public Class FontTtfList
+
+    Property List As List(Of String)
+        Get
+            Return Me.Paths
+        End Get
+        Set(ByVal value As List(Of String))
+            Me.Paths = value
+
+        End Set
+    End Property
+
+    ReadOnly Property Count As Integer
+        Get
+            Return Me.Paths.Count
+        End Get
+    End Property
+
+    Function GetAt(ByVal index As Integer) As String
+        Return Me.Paths.Item(index)
+    End Function
+
+
+    Public Paths As List(Of String)
+    Public Sub New()
+        Paths = New List(Of String)
+
+    End Sub
+
+    ''' <summary>
+    ''' Only .ttf files directly inside each immediate subfolder of value are collected; files in
+    ''' value itself or deeper levels are not. Calling again appends, so paths can repeat.
+    ''' </summary>
+    Public Sub BuildList(value As String)
+        Dim filedirs() As String = IO.Directory.GetDirectories(value)
+        Dim bb As String
+
+        For Each pp In filedirs
+
+
+            Dim filenames() As String = IO.Directory.GetFiles(pp, "*.ttf")
+
+            For Each bb In filenames
+                Me.Paths.Add(bb)
+
+            Next
+
+        Next
+
+    End Sub
+End Class

@@ -1,0 +1,111 @@
+Public Class Runscreen
+    'launches a screensaver program inside this control. 
+    'This control fullscreen can be used to display desktop wallpaper.
+
+    Dim screenSaverProc As Process = Nothing
+    Private screenSaverPath1 As String
+
+    Sub New()
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+
+    End Sub
+    '' Property to set to run desktop background
+
+    Public Property RunDesktopBackground() As String
+        Get
+            Return screenSaverPath1
+        End Get
+        Set(ByVal Value As String)
+            ' Windows property collection
+            Me.Top = 0
+            Me.Left = 0
+            Me.Height = Screen.PrimaryScreen.WorkingArea.Height
+            Me.Width = Screen.PrimaryScreen.WorkingArea.Width
+            Dim Progman As IntPtr
+            Dim SHELLDLL As IntPtr
+            Dim FolderView As Object
+            Dim wuser As UsUser32
+            wuser = New UsUser32
+            Try
+                ' Walks Progman, then SHELLDLL_DefView, then the SysListView32 named FolderView;
+                ' if any of them is missing, nothing is reparented and no screensaver starts.
+                Progman = UsUser32.FindWindow("ProgMan", Nothing)
+                If Not Progman.Equals(IntPtr.Zero) Then
+                    SHELLDLL = UsUser32.FindWindowEx(Progman, IntPtr.Zero, "SHELLDLL_DefView", Nothing)
+                    If Not SHELLDLL.Equals(IntPtr.Zero) Then
+                        FolderView = UsUser32.FindWindowEx(SHELLDLL, IntPtr.Zero, "SysListView32", "FolderView")
+                        If Not FolderView.Equals(IntPtr.Zero) Then
+                            ' Reparenting into the desktop icon list view puts this control behind
+                            ' the icons.
+                            UsUser32.SetParent(CType(Me.Handle.ToInt32, System.IntPtr), CType(CType(FolderView, System.IntPtr), System.IntPtr))
+                            ScreensaverPath = Value
+                        End If
+                    End If
+                End If
+                Me.SendToBack()
+            Catch ex As Exception
+
+            End Try
+
+        End Set
+    End Property
+    'property to set screensaver path
+    Public Property ScreensaverPath() As String
+        Get
+            Return screenSaverPath1
+        End Get
+        Set(ByVal Value As String)
+            Me.Visible = True
+            screenSaverPath1 = Value
+            ' The /p switch with this control's handle asks the screensaver for preview mode drawn
+            ' into this window; every assignment relaunches.
+            LaunchScreensaver(" ""/p" + Me.Handle.ToString() + """")
+        End Set
+    End Property
+
+    'Launches screensaver with given arguments
+    Private Sub LaunchScreensaver(ByVal args As String)
+
+        Try
+            'Kill previous process
+            If Not screenSaverProc Is Nothing Then
+                ' Only one screensaver process is kept: any earlier one is killed before a new
+                ' launch.
+                screenSaverProc.Kill()
+                screenSaverProc = Nothing
+            End If
+
+
+            If Not String.IsNullOrEmpty(ScreensaverPath) Then
+                Me.Visible = True
+                Dim start As New ProcessStartInfo(ScreensaverPath & args, "")
+                start.UseShellExecute = False
+
+                screenSaverProc = Process.Start(start)
+            Else
+                ' A null or empty path hides the control instead of launching anything.
+                Me.Visible = False
+            End If
+        Catch e As Exception
+            ' Failures from Kill or Start surface as one exception carrying the path.
+            Throw New Exception("Could not launch screensaver:" & ScreensaverPath, e)
+        End Try
+    End Sub
+    'read only property to get the handle of the form.
+    Public ReadOnly Property Hwnd() As Integer
+        Get
+            Return Me.Handle.ToInt32
+        End Get
+    End Property
+    Public Overloads Sub Show()
+        Me.Visible = True
+        Me.BringToFront()
+        MyBase.Show()
+    End Sub
+    Public Overloads Sub Close()
+        MyBase.Finalize()
+    End Sub
+End Class
