@@ -34,7 +34,7 @@ Partial Public Class HtmlFilters
             End If
         Next
 
-        mewp = Filter(words, f)
+        mewp = Strings.Filter(words, f)
 
         ' Split removed the ")" from every piece, so it is put back to rebuild one whole
         ' declaration. Only the first piece containing f is used, even when f was taken from a
@@ -400,7 +400,7 @@ Partial Public Class HtmlFilters
                     mewp = Nothing
                     ' With False, Filter keeps the pieces that do not contain f, which are the
                     ' further effects. They are passed on without their closing ")".
-                    mewp = Filter(words, f, False)
+                    mewp = Strings.Filter(words, f, False)
                     ' The split always leaves one piece after the final ")", which is empty when
                     ' the text ends there, so a single effect gives a length of 1 here. Example:
                     ' "A(x) B(y)" splits into "A(x", " B(y" and "". Dropping the pieces that

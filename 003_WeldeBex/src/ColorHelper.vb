@@ -178,3 +178,65 @@ Public NotInheritable Class ColorHelper
         Return HSVValues
     End Function
 End Class
+
+''' <summary>
+''' A colour by its red, green and blue parts, each 0-255.
+''' </summary>
+Public Structure RGB
+    Private ReadOnly m_Red, m_Green, m_Blue As Integer
+
+    Public Sub New(ByVal R As Integer, ByVal G As Integer, ByVal B As Integer)
+        m_Red = R
+        m_Green = G
+        m_Blue = B
+    End Sub
+
+    Public ReadOnly Property Red() As Integer
+        Get
+            Return m_Red
+        End Get
+    End Property
+
+    Public ReadOnly Property Green() As Integer
+        Get
+            Return m_Green
+        End Get
+    End Property
+
+    Public ReadOnly Property Blue() As Integer
+        Get
+            Return m_Blue
+        End Get
+    End Property
+End Structure
+
+''' <summary>
+''' A colour by its hue, saturation and brightness, each on a 0-255 scale.
+''' </summary>
+Public Structure HSV
+    Private ReadOnly m_Hue, m_Saturation, m_Brightness As Integer
+
+    Public Sub New(ByVal H As Integer, ByVal S As Integer, ByVal V As Integer)
+        m_Hue = H
+        m_Saturation = S
+        m_Brightness = V
+    End Sub
+
+    Public ReadOnly Property Hue() As Integer
+        Get
+            Return m_Hue
+        End Get
+    End Property
+
+    Public ReadOnly Property Saturation() As Integer
+        Get
+            Return m_Saturation
+        End Get
+    End Property
+
+    Public ReadOnly Property Brightness() As Integer
+        Get
+            Return m_Brightness
+        End Get
+    End Property
+End Structure

@@ -131,4 +131,18 @@ Partial Public Class FontList
         Catch : End Try
     End Sub
 
+    ''' <summary>
+    ''' Draws the family's name in that family and style on an image the size of FlowLab1's buttons.
+    ''' </summary>
+    Private Function AddString(ByVal family As FontFamily, ByVal index As Integer, ByVal style As FontStyle) As Image
+        familyName = family.Name
+        pointF = New PointF(2, 2)
+        solidBrush = New SolidBrush(Color.Black)
+        Dim sample As New Bitmap(Math.Max(FlowLab1.ButtonWidth, 1), Math.Max(FlowLab1.ButtonHeight, 1))
+        Using g As Graphics = Graphics.FromImage(sample), sampleFont As New Font(family, Math.Max(FlowLab1.ButtonHeight - 8, 1), style, GraphicsUnit.Pixel)
+            g.DrawString(familyName, sampleFont, solidBrush, pointF)
+        End Using
+        Return sample
+    End Function
+
 End Class

@@ -27,20 +27,20 @@ Public Class Runscreen
             Dim Progman As IntPtr
             Dim SHELLDLL As IntPtr
             Dim FolderView As Object
-            Dim wuser As UsUser32
-            wuser = New UsUser32
+            Dim wuser As Win32Functions
+            wuser = New Win32Functions
             Try
                 ' Walks Progman, then SHELLDLL_DefView, then the SysListView32 named FolderView;
                 ' if any of them is missing, nothing is reparented and no screensaver starts.
-                Progman = UsUser32.FindWindow("ProgMan", Nothing)
+                Progman = Win32Functions.FindWindow("ProgMan", Nothing)
                 If Not Progman.Equals(IntPtr.Zero) Then
-                    SHELLDLL = UsUser32.FindWindowEx(Progman, IntPtr.Zero, "SHELLDLL_DefView", Nothing)
+                    SHELLDLL = Win32Functions.FindWindowEx(Progman, IntPtr.Zero, "SHELLDLL_DefView", Nothing)
                     If Not SHELLDLL.Equals(IntPtr.Zero) Then
-                        FolderView = UsUser32.FindWindowEx(SHELLDLL, IntPtr.Zero, "SysListView32", "FolderView")
+                        FolderView = Win32Functions.FindWindowEx(SHELLDLL, IntPtr.Zero, "SysListView32", "FolderView")
                         If Not FolderView.Equals(IntPtr.Zero) Then
                             ' Reparenting into the desktop icon list view puts this control behind
                             ' the icons.
-                            UsUser32.SetParent(CType(Me.Handle.ToInt32, System.IntPtr), CType(CType(FolderView, System.IntPtr), System.IntPtr))
+                            Win32Functions.SetParent(CType(Me.Handle.ToInt32, System.IntPtr), CType(CType(FolderView, System.IntPtr), System.IntPtr))
                             ScreensaverPath = Value
                         End If
                     End If
@@ -81,7 +81,7 @@ Public Class Runscreen
 
             If Not String.IsNullOrEmpty(ScreensaverPath) Then
                 Me.Visible = True
-                Dim start As New ProcessStartInfo(ScreensaverPath & args, "")
+                Dim start As New ProcessStartInfo(ScreensaverPath, args)
                 start.UseShellExecute = False
 
                 screenSaverProc = Process.Start(start)
