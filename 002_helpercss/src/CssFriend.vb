@@ -1145,7 +1145,7 @@ Public Class CssFriend
         End Set
     End Property
 
-    <TypeConverter(GetType(UIFellesEditor)), DefaultValue(""), Category("Text"), Description("The amount of additional space between words in the object")> Public Property wordSpacing() As String
+    <DefaultValue(""), Category("Text"), Description("The amount of additional space between words in the object")> Public Property wordSpacing() As String
         Get
             Return _wordSpacing
         End Get

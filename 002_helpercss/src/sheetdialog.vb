@@ -1,6 +1,7 @@
 Public Class SheetDialog
     Public Property SelectedSheet()
         Get
+            CssSheet1.UpdateSelected()
             Return CType(CssSheet1.css, ZenledorHtmlHelperDoc._ZenledorSheethelper).CssText
         End Get
         Set(ByVal value)
