@@ -63,7 +63,7 @@ Partial Public Class HtmlFilters
                     ' after "(" and the length stops just before ")". Example: "Fade(duration=2)"
                     ' has length 16 and "(" at index 4, giving Mid(Value, 6, 10) = "duration=2".
                     tmp = Mid(Value, Value.IndexOf("(") + 2, llen - (Value.IndexOf("(") + 2))
-                    Dim arr() As String = tmp.Split(",")
+                    Dim arr() As String = Replace(Replace(tmp, " =", "="), "= ", "=").Split(",")
                     Dim d() As String = arr(0).Split("=")
                     Dim k As Object = d(0)
                     ' If no grid item is selected, reading pp.Instance throws and the empty Catch
@@ -77,7 +77,7 @@ Partial Public Class HtmlFilters
                             Dim object1 As Barn = Nothing
                             object1 = CType(pp.Instance, Barn)
                             ' Keys are compared trimmed and lower-cased, and values are assigned
-                            ' as written, without trimming. Unknown keys are skipped, and a
+                            ' with the spaces around "=" removed. Unknown keys are skipped, and a
                             ' repeated key keeps its last value. A piece with no "=" makes p(1)
                             ' throw: keys before it stay applied, but the grid is not reassigned
                             ' and further effects are not listed.

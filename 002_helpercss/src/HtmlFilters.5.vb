@@ -51,7 +51,7 @@ Partial Public Class HtmlFilters
                 ' With no "(" in the entry, parbloc(1) throws, and parbloc stays as the
                 ' one-element split of the whole entry. For "FlipH" its only piece is "FlipH",
                 ' which matches no parameter name, so the effect is added with default settings.
-                parbloc = parbloc(1).Split(",")
+                parbloc = Replace(Replace(parbloc(1), " =", "="), "= ", "=").Split(",")
             Catch ex As Exception
             End Try
 

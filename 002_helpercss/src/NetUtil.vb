@@ -120,7 +120,7 @@ Public Class NetUtil
     End Function
     Public Function ImageToBase64String(ByVal image As System.Drawing.Image, ByVal format As System.Drawing.Imaging.ImageFormat) As String
         Dim str As System.IO.MemoryStream = New System.IO.MemoryStream
-        image.Save(str, image.RawFormat)
+        image.Save(str, format)
         ImageToBase64String = Convert.ToBase64String(str.ToArray)
         str.Close()
     End Function
