@@ -4,26 +4,22 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' An HttpListener on 127.0.0.1 that answers every request with Body and keeps the last request's
-''' URL.
+''' A web server on 127.0.0.1 that answers every GET with Body and keeps the last request's target:
+''' a path, or the whole URL when the request came through it as a proxy. (Mono's HttpListener
+''' turns away a proxied request for another host unless it listens on every address.)
 ''' </summary>
 Public Class LocalServer
     Implements IDisposable
 
-    Private ReadOnly listener As New HttpListener
+    Private ReadOnly listener As New Sockets.TcpListener(IPAddress.Loopback, 0)
     Public Property Body As String
     Public Property LastUrl As String
     Public ReadOnly Url As String
 
     Public Sub New(ByVal body As String)
         Me.Body = body
-        Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
-        probe.Start()
-        Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
-        probe.Stop()
-        Url = "http://127.0.0.1:" & port & "/"
-        listener.Prefixes.Add(Url)
         listener.Start()
+        Url = "http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port & "/"
         Dim worker As New Thread(AddressOf Answer) With {.IsBackground = True}
         worker.Start()
     End Sub
@@ -31,18 +27,23 @@ Public Class LocalServer
     Private Sub Answer()
         Try
             Do
-                Dim context As HttpListenerContext = listener.GetContext()
-                LastUrl = context.Request.RawUrl
-                Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(Body)
-                context.Response.OutputStream.Write(bytes, 0, bytes.Length)
-                context.Response.Close()
+                Using client = listener.AcceptTcpClient(), stream = client.GetStream()
+                    Dim reader As New IO.StreamReader(stream)
+                    LastUrl = reader.ReadLine().Split(" "c)(1)
+                    Do While reader.ReadLine() <> ""
+                    Loop
+                    Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(Body)
+                    Dim head() As Byte = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & bytes.Length & vbCrLf & vbCrLf)
+                    stream.Write(head, 0, head.Length)
+                    stream.Write(bytes, 0, bytes.Length)
+                End Using
             Loop
         Catch ex As Exception
         End Try
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        listener.Close()
+        listener.Stop()
     End Sub
 End Class
 
@@ -64,8 +65,8 @@ Public Module UI
     Public Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
         Dim timer As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
-                                   Dim dialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                   If dialog IsNot Nothing AndAlso dialog.Visible Then
+                                   Dim dialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                   If dialog IsNot Nothing Then
                                        timer.Stop()
                                        act(dialog)
                                    End If
