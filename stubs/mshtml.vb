@@ -86,8 +86,6 @@ Namespace mshtml
         Public Overrides Function TryGetMember(ByVal binder As GetMemberBinder, ByRef result As Object) As Boolean
             Dim name As String = CssName(binder.Name)
             Select Case name
-                Case "CSS-TEXT"
-                    result = cssText
                 Case "Z-INDEX"
                     ' A number; 0 when unset or not a number (auto).
                     Dim number As Integer
@@ -113,8 +111,6 @@ Namespace mshtml
         Public Overrides Function TrySetMember(ByVal binder As SetMemberBinder, ByVal value As Object) As Boolean
             Dim name As String = CssName(binder.Name)
             Select Case name
-                Case "CSS-TEXT"
-                    cssText = CStr(value)
                 Case "TEXT-DECORATION-BLINK", "TEXT-DECORATION-LINE-THROUGH", "TEXT-DECORATION-NONE", "TEXT-DECORATION-OVERLINE", "TEXT-DECORATION-UNDERLINE"
                     ' The flags add their word to TEXT-DECORATION or take it out.
                     Dim words As List(Of String) = DecorationWords()
