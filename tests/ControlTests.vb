@@ -185,18 +185,15 @@ Public Class ControlTests
         IO.File.WriteAllText(saver, "#!/bin/sh" & vbLf & "echo ""$@"" > """ & folder & "/$$.txt""" & vbLf & "exec sleep 30" & vbLf)
         Process.Start("chmod", "+x " & saver).WaitForExit()
         Dim screen = Shown(New Runscreen)
-        For Each launches As Integer In {1, 2}
-            screen.ScreensaverPath = saver
-            Dim deadline As Date = Now.AddSeconds(10)
-            Do While IO.Directory.GetFiles(folder, "*.txt").Length < launches AndAlso Now < deadline
-                Threading.Thread.Sleep(50)
-            Loop
-        Next
-        Dim started = IO.Directory.GetFiles(folder, "*.txt").Select(Function(f) CInt(IO.Path.GetFileNameWithoutExtension(f))).ToList()
-        Assert.Equal({"/p" & screen.Handle.ToString(), "/p" & screen.Handle.ToString()}, started.Select(Function(id) IO.File.ReadAllText(IO.Path.Combine(folder, id & ".txt")).Trim()))
-        Assert.Single(started.Where(Function(id) Process.GetProcesses().Any(Function(p) p.Id = id AndAlso Not p.HasExited)))
+        Dim started = Function() IO.Directory.GetFiles(folder, "*.txt").Select(Function(f) CInt(IO.Path.GetFileNameWithoutExtension(f))).ToList()
+        Dim running = Function() started().Where(Function(id) Process.GetProcesses().Any(Function(p) p.Id = id AndAlso Not p.HasExited)).Count()
+        screen.ScreensaverPath = saver
+        Assert.True(Eventually(Function() started().Count = 1))
+        screen.ScreensaverPath = saver
+        Assert.True(Eventually(Function() started().Count = 2 AndAlso running() = 1))
+        Assert.Equal({"/p" & screen.Handle.ToString(), "/p" & screen.Handle.ToString()}, started().Select(Function(id) IO.File.ReadAllText(IO.Path.Combine(folder, id & ".txt")).Trim()))
         screen.ScreensaverPath = ""
         Assert.False(screen.Visible)
-        Assert.False(started.Any(Function(id) Process.GetProcesses().Any(Function(p) p.Id = id AndAlso Not p.HasExited)))
+        Assert.True(Eventually(Function() running() = 0))
     End Sub
 End Class

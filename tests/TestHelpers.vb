@@ -79,4 +79,16 @@ Public Module UI
         IO.Directory.CreateDirectory(path)
         Return path
     End Function
+
+    ''' <summary>
+    ''' True as soon as condition holds, False when it still fails after ten seconds.
+    ''' </summary>
+    Public Function Eventually(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim deadline As Date = Now.AddSeconds(10)
+        Do Until condition()
+            If Now > deadline Then Return False
+            Threading.Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
 End Module
