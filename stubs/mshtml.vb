@@ -56,12 +56,13 @@ Namespace mshtml
                     Return
                 Case "BORDER", "BORDER-TOP", "BORDER-RIGHT", "BORDER-BOTTOM", "BORDER-LEFT"
                     ' Width, style and colour in any order.
+                    Dim styleWord As String = words.FirstOrDefault(Function(w) BorderStyles.Contains(w.ToLowerInvariant()))
+                    Dim widthWord As String = words.FirstOrDefault(Function(w) Char.IsDigit(w(0)) OrElse {"thin", "medium", "thick"}.Contains(w.ToLowerInvariant()))
+                    Dim colorWords As String = String.Join(" ", words.Where(Function(w) w IsNot styleWord AndAlso w IsNot widthWord))
                     For Each side As String In If(name = "BORDER", Sides, New String() {name.Substring(7)})
-                        Dim styleWord As String = words.FirstOrDefault(Function(w) BorderStyles.Contains(w.ToLowerInvariant()))
-                        Dim widthWord As String = words.FirstOrDefault(Function(w) Char.IsDigit(w(0)) OrElse {"thin", "medium", "thick"}.Contains(w.ToLowerInvariant()))
                         SetValue("BORDER-" & side & "-WIDTH", widthWord)
                         SetValue("BORDER-" & side & "-STYLE", styleWord)
-                        SetValue("BORDER-" & side & "-COLOR", String.Join(" ", words.Where(Function(w) w IsNot styleWord AndAlso w IsNot widthWord)))
+                        SetValue("BORDER-" & side & "-COLOR", colorWords)
                     Next
                     Return
             End Select
