@@ -25,6 +25,17 @@ Public Class FilterTests
         Assert.Equal(text, filters.Filter)
     End Sub
     <Fact>
+    Public Sub TransitionsOfEveryVendorReadBackWithTheirSettingsAndEffects()
+        For Each text As String In {"progid:DXImageTransform.Microsoft.Barn() progid:DXImageTransform.Microsoft.Alpha(Opacity = 40) ",
+                                    "ProgId:DXImageTransform.MetaCreations.Zigzag(Duration = 3)",
+                                    "progid:DXImageTransform.Corel.Swirl(Duration = 3)"}
+            Dim filters = Shown(New HtmlFilters)
+            filters.Filter = text
+            Assert.Equal(text, filters.Filter)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub HtmlFiltersKeepsEffectsWithoutATransition()
         Dim text As String = "progid:DXImageTransform.Microsoft.Alpha(Opacity = 50) "
         Dim filters = Shown(New HtmlFilters)
@@ -72,6 +83,29 @@ Public Class FilterTests
         glow.Color = "red"
         glow.Strength = "5"
         Assert.Equal("progid:DXImageTransform.Microsoft.Glow( Color = red , Strength = 5 )", PreviewFilter(dropdown))
+    End Sub
+
+    <Fact>
+    Public Sub EffectsAreWrittenUnderTheirNameAndReadBackInATransition()
+        Dim dropdown = Shown(New EffectDropdown)
+        For Each row As String() In {({"Microsoft.CrBlur", "PixelRadius", "progid:DXImageTransform.Microsoft.CrBlur("}),
+                                     ({"Intel.Additive", "Alpha", "IntelAdditive("}),
+                                     ({"Microsoft.CREngrave", "Bias", "progid:DXImageTransform.Microsoft.CrEngrave("}),
+                                     ({"Microsoft.Xray", "Enabled", "progid:DXImageTransform.Microsoft.Xray("}),
+                                     ({"Microsoft.MaskFilter", "Color", "progid:DXImageTransform.Microsoft.MaskFilter("}),
+                                     ({"Microsoft.Compositor", "compositFunction", "progid:DXImageTransform.Microsoft.Compositor("})}
+            dropdown.HtmlEffect1.ComboBox1.SelectedItem = row(0)
+            Dim settings As Object = dropdown.HtmlEffect1.PropertyGrid1.SelectedObject
+            CallByName(settings, row(1), CallType.Let, "2")
+            Assert.StartsWith(row(2), PreviewFilter(dropdown))
+            Dim filters = Shown(New HtmlFilters)
+            filters.Filter = BarnText
+            CType(filters.PropertyGrid1.SelectedObject, HtmlFilters.Barn).EffectFilters.Add(New Effectfilter With {.Effect = row(0), .EffectObject = settings})
+            Dim text As String = filters.Filter
+            Assert.EndsWith(" = 2) ", text)
+            filters.Filter = text
+            Assert.Equal(text, filters.Filter)
+        Next
     End Sub
 
     <Fact>

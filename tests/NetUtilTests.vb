@@ -5,9 +5,13 @@ Public Class NetUtilTests
     <Fact>
     Public Sub MimeTypeComesFromTheRegistry()
         Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(".zzt").SetValue("Content Type", "application/x-zzt")
-        Dim util As New NetUtil
-        Assert.Equal("application/x-zzt", util.GetMimeType(".ZZT"))
-        Assert.Equal("text/plain", util.GetMimeType(".nosuchextension"))
+        Try
+            Dim util As New NetUtil
+            Assert.Equal("application/x-zzt", util.GetMimeType(".ZZT"))
+            Assert.Equal("text/plain", util.GetMimeType(".nosuchextension"))
+        Finally
+            Microsoft.Win32.Registry.ClassesRoot.DeleteSubKeyTree(".zzt")
+        End Try
     End Sub
 
     <Fact>

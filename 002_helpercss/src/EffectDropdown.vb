@@ -129,6 +129,7 @@ Public Class EffectDropdown
 
                 Case "DXTMaskFilter"
                     Dim effectstyles As DXTMaskFilter = Me.HtmlEffect1.PropertyGrid1.SelectedObject
+                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color, "") & " )"
 
                 Case "DXTMatrix"
                     Dim effectstyles As DXTMatrix = Me.HtmlEffect1.PropertyGrid1.SelectedObject
@@ -216,13 +217,13 @@ Public Class EffectDropdown
                 geteffectfilter = "FlipV"
             Case Is = "microsoft.ndfxarteffects"
                 geteffectfilter = "progid:DXImageTransform.Microsoft.NDFXArtEffects"
-            Case Is = "crblur"
+            Case Is = "crblur", "microsoft.crblur"
                 geteffectfilter = "progid:DXImageTransform.Microsoft.CrBlur"
             Case Is = "microsoft.cremboss"
                 geteffectfilter = "progid:DXImageTransform.Microsoft.CrEmboss"
             Case Is = "microsoft.crengrave"
                 geteffectfilter = "progid:DXImageTransform.Microsoft.CrEngrave"
-            Case Is = "inteladditive"
+            Case Is = "inteladditive", "intel.additive"
                 geteffectfilter = "IntelAdditive"
             Case Else
                 geteffectfilter = ""

@@ -98,6 +98,7 @@ Public Class HtmlEffect
                     PropertyGrid1.SelectedObject = New DXTWave
 
                 Case LCase("Microsoft.Xray")
+                    PropertyGrid1.SelectedObject = New FlipH
                 Case LCase("IntelAdditive"), _
                 "intel.additive"
                     PropertyGrid1.SelectedObject = New DispAdditive

@@ -103,6 +103,8 @@ Partial Public Class HtmlFilters
                 fstyl = "ProgId:DXImageTransform.MetaCreations.Twister"
             Case "metacreations.pagecurl"
                 fstyl = "ProgId:DXImageTransform.MetaCreations.PageCurl"
+            Case "metacreations.zigzag"
+                fstyl = "ProgId:DXImageTransform.MetaCreations.Zigzag"
             ' Each Cr* filter accepts both the short name and the vendor-prefixed name. Either
             ' form gives the same progid string.
             Case "crbarn", "microsoft.crbarn"

@@ -101,6 +101,8 @@ Partial Public Class HtmlFilters
                 tmpBoolean = True
             Case CStr(LCase("ProgId:DXImageTransform.MetaCreations.PageCurl"))
                 tmpBoolean = True
+            Case CStr(LCase("ProgId:DXImageTransform.MetaCreations.Zigzag"))
+                tmpBoolean = True
             Case CStr(LCase("progid:DXImageTransform.Microsoft.CrBarn"))
                 tmpBoolean = True
             Case CStr(LCase("progid:DXImageTransform.Microsoft.CrBlinds"))

@@ -44,8 +44,8 @@ Partial Public Class HtmlFilters
         If ret Then
             Dim tmp As String = Value
             Dim llen As Integer = 0
-            ' The progid prefix is dropped, so the combo shows only the name after it.
-            tmp = Replace(Value, "progid:DXImageTransform.", "")
+            ' The progid prefix, in any casing, is dropped, so the combo shows only the name after it.
+            tmp = Replace(Value, "progid:DXImageTransform.", "", Compare:=CompareMethod.Text)
             ' This keeps everything before "(", since IndexOf counts the characters ahead of it
             ' and that count is used as the length. Example: "Microsoft.Barn(duration=1)" has "("
             ' at index 14, giving "Microsoft.Barn".
@@ -63,7 +63,7 @@ Partial Public Class HtmlFilters
                     ' after "(" and the length stops just before ")". Example: "Fade(duration=2)"
                     ' has length 16 and "(" at index 4, giving Mid(Value, 6, 10) = "duration=2".
                     tmp = Mid(Value, Value.IndexOf("(") + 2, llen - (Value.IndexOf("(") + 2))
-                    Dim arr() As String = Replace(Replace(tmp, " =", "="), "= ", "=").Split(",")
+                    Dim arr() As String = tmp.Replace(" =", "=").Replace("= ", "=").Split(",")
                     Dim d() As String = arr(0).Split("=")
                     Dim k As Object = d(0)
                     ' If no grid item is selected, reading pp.Instance throws and the empty Catch
@@ -390,6 +390,48 @@ Partial Public Class HtmlFilters
                                         object1.Duration = p(1)
                                     Case "copyright"
                                         object1.Copyright = p(1)
+                                End Select
+                            Next
+                            Me.PropertyGrid1.SelectedObject = object1
+                        Case "Corel"
+                            Dim object1 As Corel = Nothing
+                            object1 = CType(pp.Instance, Corel)
+                            For j As Integer = 0 To UBound(arr)
+                                Dim p() As String = arr(j).Split("=")
+                                Select Case Trim(LCase(p(0)))
+                                    Case "duration"
+                                        object1.Duration = p(1)
+                                    Case "copyright"
+                                        object1.Copyright = p(1)
+                                End Select
+                            Next
+                            Me.PropertyGrid1.SelectedObject = object1
+                        Case "CorelPanZoom"
+                            Dim object1 As CorelPanZoom = Nothing
+                            object1 = CType(pp.Instance, CorelPanZoom)
+                            For j As Integer = 0 To UBound(arr)
+                                Dim p() As String = arr(j).Split("=")
+                                Select Case Trim(LCase(p(0)))
+                                    Case "duration"
+                                        object1.Duration = p(1)
+                                    Case "copyright"
+                                        object1.Copyright = p(1)
+                                    Case "endbottom"
+                                        object1.EndBottom = p(1)
+                                    Case "endleft"
+                                        object1.EndLeft = p(1)
+                                    Case "endright"
+                                        object1.EndRight = p(1)
+                                    Case "endtop"
+                                        object1.EndTop = p(1)
+                                    Case "startbottom"
+                                        object1.StartBottom = p(1)
+                                    Case "startleft"
+                                        object1.StartLeft = p(1)
+                                    Case "startright"
+                                        object1.StartRight = p(1)
+                                    Case "starttop"
+                                        object1.StartTop = p(1)
                                 End Select
                             Next
                             Me.PropertyGrid1.SelectedObject = object1

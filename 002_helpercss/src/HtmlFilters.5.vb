@@ -51,7 +51,7 @@ Partial Public Class HtmlFilters
                 ' With no "(" in the entry, parbloc(1) throws, and parbloc stays as the
                 ' one-element split of the whole entry. For "FlipH" its only piece is "FlipH",
                 ' which matches no parameter name, so the effect is added with default settings.
-                parbloc = Replace(Replace(parbloc(1), " =", "="), "= ", "=").Split(",")
+                parbloc = parbloc(1).Replace(" =", "=").Replace("= ", "=").Split(",")
             Catch ex As Exception
             End Try
 
@@ -276,8 +276,8 @@ Partial Public Class HtmlFilters
                     myEffect.Effect = eff
                     myEffect.EffectObject = myDXTEmboss
                     PropertyGrid1.SelectedObject.EffectFilters.add(myEffect)
-                ' Both names build a CrEngrave, and Effect keeps the name that was written.
-                Case "Microsoft.Engrave", "Microsoft.CREngrave"
+                ' These names build a CrEngrave, and Effect keeps the name that was written.
+                Case "Microsoft.Engrave", "Microsoft.CREngrave", "Microsoft.CrEngrave"
                     Dim myDXTEngrave As New CrEngrave
 
                     For ii As Integer = 0 To UBound(parbloc)
@@ -293,7 +293,8 @@ Partial Public Class HtmlFilters
                     myEffect.Effect = eff
                     myEffect.EffectObject = myDXTEngrave
                     PropertyGrid1.SelectedObject.EffectFilters.add(myEffect)
-                Case "FlipH"
+                ' Xray has only Enabled too, so it is held in a FlipH under its own name.
+                Case "FlipH", "Microsoft.Xray"
                     Dim myDXTFlipH As New FlipH
 
                     For ii As Integer = 0 To UBound(parbloc)
@@ -476,9 +477,6 @@ Partial Public Class HtmlFilters
                     myEffect.Effect = eff
                     myEffect.EffectObject = myDXTWave
                     PropertyGrid1.SelectedObject.EffectFilters.add(myEffect)
-                ' Select Case does not fall through, so this Case adds no effect and never reaches
-                ' the IntelAdditive branch.
-                Case "Microsoft.Xray"
                 Case "IntelAdditive"
                     Dim myIntel As New DispAdditive
 

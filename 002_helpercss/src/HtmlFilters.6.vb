@@ -32,7 +32,8 @@ Partial Public Class HtmlFilters
                 ' not be relied on.
                 For y = 0 To UBound(prop)
                     ' The property name goes into the output as it stands, casing included, so
-                    ' renaming a property changes the generated text.
+                    ' renaming a property changes the generated text. Only compositFunction is
+                    ' written as the filter's own parameter name, Function.
                     nomefiltro = prop(y).Name
                     ' The nested filter collection is skipped only by this exact property name.
                     ' Renaming EffectFilters in a settings class would let the collection be
@@ -65,7 +66,7 @@ Partial Public Class HtmlFilters
                 ' this appends "progid:DXImageTransform.Microsoft.Blur(A = 1, B = 2) ". An effect
                 ' name the lookup does not know maps to "", which leaves a bare "(A = 1, B = 2) "
                 ' block.
-                z &= geteffectfilter(effy.Effectfilters(x).Effect) & "(" & effcode & ") "
+                z &= geteffectfilter(effy.Effectfilters(x).Effect) & "(" & Replace(effcode, "compositFunction =", "Function =") & ") "
                 ' Cleared for every entry so that one filter's parameters never carry over into
                 ' the next block.
                 effcode = ""
@@ -121,7 +122,7 @@ Partial Public Class HtmlFilters
                         End If
                     End If
                 Next
-                z &= geteffectfilter(f.Effectfilters(x).Effect) & "(" & effcode & ") "
+                z &= geteffectfilter(f.Effectfilters(x).Effect) & "(" & Replace(effcode, "compositFunction =", "Function =") & ") "
                 effcode = ""
             Next
             pg = Nothing
@@ -181,13 +182,13 @@ Partial Public Class HtmlFilters
                 Return "FlipV"
             Case "microsoft.ndfxarteffects"
                 Return "progid:DXImageTransform.Microsoft.NDFXArtEffects"
-            Case "crblur"
+            Case "crblur", "microsoft.crblur"
                 Return "progid:DXImageTransform.Microsoft.CrBlur"
             Case "microsoft.cremboss"
                 Return "progid:DXImageTransform.Microsoft.CrEmboss"
             Case "microsoft.crengrave"
                 Return "progid:DXImageTransform.Microsoft.CrEngrave"
-            Case "inteladditive"
+            Case "inteladditive", "intel.additive"
                 Return "IntelAdditive"
             ' Unlisted names return "" instead of throwing, so one unknown effect does not abort
             ' building the whole filter string.
