@@ -34,7 +34,7 @@ Namespace mshtml
         ''' "fontWeight", "font-weight" and "FONT-WEIGHT" all give FONT-WEIGHT; styleFloat is FLOAT.
         ''' </summary>
         Private Shared Function CssName(ByVal name As String) As String
-            name = Regex.Replace(name.Trim(), "(?<=[a-z0-9])([A-Z])", "-$1").ToUpperInvariant()
+            name = Regex.Replace(name.Trim(), "(?<=[a-z])([A-Z])", "-$1").ToUpperInvariant()
             Return If(name = "STYLE-FLOAT", "FLOAT", name)
         End Function
 

@@ -4,12 +4,13 @@ Public Class CssEditorTests
 
     <Fact>
     Public Sub CssFriendSplitsAndRebuildsStyleText()
-        Dim css As New CssFriend With {.cssText = "color: red; font-weight: bold; Margin: 1px 2px; scrollbar-face-color: #ff00aa"}
-        Assert.Equal({"red", "bold", "2px", "#FF00AA"}, {css.color, css.fontWeight, css.marginLeft, css.scrollbarFaceColor})
+        Dim css As New CssFriend With {.cssText = "color: red; font-weight: bold; Margin: 1px 2px; scrollbar-face-color: #ff00aa; scrollbar-3dlight-color: white"}
+        Assert.Equal({"red", "bold", "2px", "#FF00AA", "WHITE"}, {css.color, css.fontWeight, css.marginLeft, css.scrollbarFaceColor, css.scrollbar3dLightColor})
         css.fontSize = "12"
         css.scrollbarArrowColor = "blue"
         Assert.Equal("COLOR: red; FONT-SIZE: 12; FONT-WEIGHT: bold; MARGIN-TOP: 1px; MARGIN-RIGHT: 2px; MARGIN-BOTTOM: 1px; MARGIN-LEFT: 2px; " &
-                     "Scrollbar-Arrow-Color:blue; Scrollbar-Face-Color:#FF00AA", css.cssText)
+                     "Scrollbar-3Dlight-Color:WHITE; Scrollbar-Arrow-Color:blue; Scrollbar-Face-Color:#FF00AA", css.cssText)
+        Assert.Equal("WHITE", New CssFriend With {.cssText = css.cssText}.scrollbar3dLightColor)
     End Sub
 
     <Fact>
@@ -89,15 +90,23 @@ Public Class CssEditorTests
     Public Sub ImageEditorWritesAChangedPathAsUrl()
         Dim css As New CssFriend With {.backgroundImage = "url(img/a.png)", .listStyleImage = "url(m.png)"}
         Dim shown As String = Nothing
-        Call New EditorHost(css, "backgroundImage", Sub(box)
-                                                   Dim images = CType(box, BackImage)
-                                                   shown = images.Label1.Text & ":" & images.TextBox1.Text
-                                                   images.TextBox1.Text = "b.png"
-                                               End Sub).Edit()
+        ' The grid stores what the editor gives back.
+        Assert.Equal("url(b.png)", New EditorHost(css, "backgroundImage", Sub(box)
+                                                                              Dim images = CType(box, BackImage)
+                                                                              shown = images.Label1.Text & ":" & images.TextBox1.Text
+                                                                              images.TextBox1.Text = "b.png"
+                                                                          End Sub).Edit())
         Assert.Equal("Background Image:img/a.png", shown)
         Assert.Equal("url(b.png)", css.backgroundImage)
-        Call New EditorHost(css, "listStyleImage", Sub(box) CType(box, BackImage).TextBox1.Text = "").Edit()
+        Assert.Equal("url(m.png)", New EditorHost(css, "listStyleImage", Sub(box) CType(box, BackImage).TextBox1.Text = "").Edit())
         Assert.Equal("url(m.png)", css.listStyleImage)
+    End Sub
+
+    <Fact>
+    Public Sub DropDownEditorsCalledWithoutAGridGiveTheValueBack()
+        For Each editor As Drawing.Design.UITypeEditor In {New UIBackgroundImageEditor, New UIBorderDesignEditor, New UIScrollbarEditor, New UIFilterEditor, New Effectfilter.UIEffectEditor}
+            Assert.Equal("x", editor.EditValue(New EditorHost(New CssFriend, "color"), "x"))
+        Next
     End Sub
 
     <Fact>

@@ -13,7 +13,7 @@ Public Class BackImage
     Public Sub New(ByVal editorService As IWindowsFormsEditorService)
         Me._editorService = editorService
         Me.Label1.Location = New System.Drawing.Point(3, 3)
-        Me.Label1.Size = New System.Drawing.Size(190, 13)
+        Me.Label1.AutoSize = True
         Me.TextBox1.Location = New System.Drawing.Point(3, 20)
         Me.TextBox1.Size = New System.Drawing.Size(190, 20)
         Me.Controls.Add(Me.Label1)

@@ -18,7 +18,7 @@ Public Class UIBackgroundImageEditor
 
 	<RefreshProperties(RefreshProperties.All)> _
 	Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
-		If (context Is Nothing OrElse provider Is Nothing) OrElse context.Instance Is Nothing Then Return MyBase.EditValue(provider, value)
+		If (context Is Nothing OrElse provider Is Nothing) OrElse context.Instance Is Nothing Then Return MyBase.EditValue(context, provider, value)
 
 		Dim obj As CssFriend = Nothing
 		Dim EditorService As IWindowsFormsEditorService = DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), IWindowsFormsEditorService)
@@ -53,7 +53,8 @@ Public Class UIBackgroundImageEditor
                     ' Writes only when the path changed and is not empty, so clearing the box
                     ' never removes an existing image.
                     If savpath <> .TextBox1.Text And Len(.TextBox1.Text) > 0 Then
-                        obj.backgroundImage = "url(" & .TextBox1.Text & ")"
+                        value = "url(" & .TextBox1.Text & ")"
+                        obj.backgroundImage = value
                     End If
 				End With
 
@@ -72,7 +73,8 @@ Public Class UIBackgroundImageEditor
                     ' Same rule as for the background image: the value is written only if the path
                     ' changed and is not empty.
                     If savpath <> .TextBox1.Text And Len(.TextBox1.Text) > 0 Then
-                        obj.listStyleImage = "url(" & .TextBox1.Text & ")"
+                        value = "url(" & .TextBox1.Text & ")"
+                        obj.listStyleImage = value
                     End If
 				End With
 

@@ -19,7 +19,7 @@ Public Class UIBorderDesignEditor
 	<RefreshProperties(RefreshProperties.All)> _
 	Overrides Function EditValue(ByVal context As ITypeDescriptorContext, ByVal provider As IServiceProvider, ByVal value As Object) As Object
 		' With no context, provider or instance, the base editor returns the value unchanged.
-		If (context Is Nothing OrElse provider Is Nothing) OrElse context.Instance Is Nothing Then Return MyBase.EditValue(provider, value)
+		If (context Is Nothing OrElse provider Is Nothing) OrElse context.Instance Is Nothing Then Return MyBase.EditValue(context, provider, value)
 
 		Dim obj As CssFriend = Nothing
 		Dim EditorService As IWindowsFormsEditorService = DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), IWindowsFormsEditorService)

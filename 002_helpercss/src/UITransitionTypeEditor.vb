@@ -184,7 +184,7 @@ Class Effectfilter
             ' Without a grid context there is nothing to edit, and the base editor returns value
             ' unchanged.
             If context Is Nothing OrElse provider Is Nothing OrElse context.Instance Is Nothing Then
-                Return MyBase.EditValue(provider, value)
+                Return MyBase.EditValue(context, provider, value)
             End If
             Dim obj As Effectfilter = Nothing
             ' Only an instance whose type is exactly Effectfilter is picked up. Subclasses do not
