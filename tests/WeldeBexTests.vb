@@ -63,6 +63,8 @@ Public Class WeldeBexTests
         Dim external As New WindowExternal
         PressWhenShown("OK", Sub(d) CType(d, helpercss.CssDialog).CssProperty1.css1.color = "blue")
         Assert.Equal("COLOR: blue; FONT-WEIGHT: bold", external.GetStyleEditor("font-weight: bold"))
+        PressWhenShown("Cancel", Sub(d) CType(d, helpercss.CssDialog).CssProperty1.css1.color = "blue")
+        Assert.Equal("color: red", external.GetStyleEditor("color: red"))
         PressWhenShown("OK")
         Assert.Equal("h1 { COLOR: red }", external.GetSheetDialog("h1 {color: red}"))
         PressWhenShown("OK")
@@ -70,7 +72,7 @@ Public Class WeldeBexTests
         PressWhenShown("Cancel")
         Assert.Equal("", external.Getcolor)
         PressWhenShown("OK")
-        Assert.Equal("Black", external.Getcolor)
+        Assert.Equal("#000000", external.Getcolor)
         Dim file As String = IO.Path.Combine(TempFolder(), "a.png")
         IO.File.WriteAllText(file, "")
         PressWhenShown("Open", Sub(d) AllControls(d).OfType(Of ComboBox).Single(Function(c) c.Text = "").Text = file)
@@ -82,7 +84,7 @@ Public Class WeldeBexTests
 
     <Fact>
     Public Sub ReadDocumentStaysInsideThePluginFolder()
-        Dim folder As String = TempFolder() & IO.Path.DirectorySeparatorChar
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(TempFolder(), "plugin")).FullName & IO.Path.DirectorySeparatorChar
         IO.File.WriteAllText(folder & "page.htm", "<p>hi</p>")
         IO.File.WriteAllText(folder & "../secret.txt", "no")
         Dim browser As New SmartWebBrowser With {.enableWindowExternal = True}
@@ -112,12 +114,12 @@ Public Class WeldeBexTests
 
     <Fact>
     Public Sub GetrankAsksTheRankServiceWithTheChecksum()
-        Using server As New LocalServer("Rank_1:1:6")
+        Using server As New LocalServer("Rank_1:1:10")
             Dim proxy = Net.WebRequest.DefaultWebProxy
             Net.WebRequest.DefaultWebProxy = New Net.WebProxy(server.Url)
             Try
                 Dim browser As New SmartWebBrowser
-                Assert.Equal("6/10", browser.Getrank("http://example.org/"))
+                Assert.Equal("10/10", browser.Getrank("http://example.org/"))
                 Assert.Equal("http://www.google.com/search?client=navclient-auto&ch=" & Google.CalculateChecksum("http://example.org/") &
                              "&features=Rank&q=info:http://example.org/", server.LastUrl)
                 server.Body = "Rank_1:1:x"
@@ -126,7 +128,7 @@ Public Class WeldeBexTests
                 Net.WebRequest.DefaultWebProxy = proxy
             End Try
         End Using
-        Assert.Matches("^6\d+$", Google.CalculateChecksum("http://example.org/"))
+        Assert.Equal("63185657472", Google.CalculateChecksum("http://example.org/"))
         Assert.NotEqual(Google.CalculateChecksum("http://example.org/"), Google.CalculateChecksum("http://example.com/"))
     End Sub
 

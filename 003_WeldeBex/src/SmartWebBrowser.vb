@@ -455,10 +455,10 @@ Public Class SmartWebBrowser
             Dim request As String = "http://www.google.com/search?client=navclient-auto&ch=" & rank & "&features=Rank&q=info:" & surl
             Dim page As New Net.WebClient
             Dim ou5 As Object = page.DownloadString(request)
-            ' Only the first character of the third colon-separated field is read. For example,
-            ' "Rank_1:1:6" gives "6/10". Any failure, including a non-digit, returns Nothing.
+            ' The whole third colon-separated field is read as a number. For example,
+            ' "Rank_1:1:10" gives "10/10". Any failure, including a non-number, returns Nothing.
             Dim os As Object = Split(ou5, ":")
-            Dim oui As Int16 = CInt(Mid(os(2), 1, 1))
+            Dim oui As Int16 = CInt(os(2))
             Return oui & "/10"
 
         Catch ex As Exception

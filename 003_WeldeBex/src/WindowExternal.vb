@@ -153,8 +153,8 @@ Public Function GetFilterEditor(ByVal value As String) As String
     Try
         Dim Dialog As New helpercss.FilterDialog
         Dialog.SelectedFilter = value
-        ' The dialog result is ignored, so on cancel the value the dialog holds is returned.
-        Dialog.ShowDialog()
+        ' On cancel the value given is returned unchanged.
+        If Dialog.ShowDialog() <> DialogResult.OK Then Return value
         GetFilterEditor = Dialog.SelectedFilter
     Catch ex As Exception
         MsgBox(ex.Message)
@@ -166,7 +166,7 @@ Public Function GetStyleEditor(ByVal value As String) As String
     Try
         Dim Dialog As New helpercss.CssDialog
         Dialog.SelectedStyle = value
-        Dialog.ShowDialog()
+        If Dialog.ShowDialog() <> DialogResult.OK Then Return value
         GetStyleEditor = Dialog.SelectedStyle
     Catch ex As Exception
         MsgBox(ex.Message)
@@ -179,7 +179,7 @@ Public Function GetSheetDialog(ByVal Value As String) As String
     Try
         Dim Dialog As New helpercss.SheetDialog
         Dialog.SelectedSheet = Value
-        Dialog.ShowDialog()
+        If Dialog.ShowDialog() <> DialogResult.OK Then Return Value
         Return Dialog.SelectedSheet
     Catch ex As Exception
         MsgBox(ex.Message)
