@@ -25,8 +25,8 @@ Public Module MailMessageExt
             mailWriter = mailWriterContructor.Invoke(New Object() {stream})
             ' Get reflection info for Send(MailWriter) method
             Dim sendMethod As MethodInfo = GetType(MailMessage).GetMethod("Send", BindingFlags.NonPublic Or BindingFlags.Instance)
-            ' Call MailMessage.Send(MailWriter)
-            sendMethod.Invoke(Message, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Object() {mailWriter, True}, Nothing)
+            ' Call MailMessage.Send(MailWriter, sendEnvelope, allowUnicode)
+            sendMethod.Invoke(Message, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Object() {mailWriter, True, True}, Nothing)
             ' Get reflection info for Close() method of MailWriter
             Dim mailWriterCloseMethod As MethodInfo = mailWriter.GetType().GetMethod("Close", BindingFlags.NonPublic Or BindingFlags.Instance)
             ' Call MailWriter.Close()
