@@ -18,30 +18,18 @@ Public Class FilterTests
 
     <Fact>
     Public Sub HtmlFiltersReadsBackWhatItWrote()
-        Dim text As String = BarnText & " progid:DXImageTransform.Microsoft.Alpha(Opacity = 50) "
-        Dim filters = Shown(New HtmlFilters)
-        filters.Filter = text
-        Assert.Equal("Microsoft.Barn", filters.ComboBox1.Text)
-        Assert.Equal(text, filters.Filter)
-    End Sub
-    <Fact>
-    Public Sub TransitionsOfEveryVendorReadBackWithTheirSettingsAndEffects()
-        For Each text As String In {"progid:DXImageTransform.Microsoft.Barn() progid:DXImageTransform.Microsoft.Alpha(Opacity = 40) ",
-                                    "ProgId:DXImageTransform.MetaCreations.Zigzag(Duration = 3)",
-                                    "progid:DXImageTransform.Corel.Swirl(Duration = 3)"}
+        ' The text and the entry it shows: transitions of every vendor, with and without settings,
+        ' and effects without a transition.
+        For Each row As String() In {({BarnText & " progid:DXImageTransform.Microsoft.Alpha(Opacity = 50) ", "Microsoft.Barn"}),
+                                     ({"progid:DXImageTransform.Microsoft.Barn() progid:DXImageTransform.Microsoft.Alpha(Opacity = 40) ", "Microsoft.Barn"}),
+                                     ({"ProgId:DXImageTransform.MetaCreations.Zigzag(Duration = 3)", "MetaCreations.Zigzag"}),
+                                     ({"progid:DXImageTransform.Corel.Swirl(Duration = 3)", "Corel.Swirl"}),
+                                     ({"progid:DXImageTransform.Microsoft.Alpha(Opacity = 50) ", "Effects"})}
             Dim filters = Shown(New HtmlFilters)
-            filters.Filter = text
-            Assert.Equal(text, filters.Filter)
+            filters.Filter = row(0)
+            Assert.Equal(row(1), filters.ComboBox1.Text)
+            Assert.Equal(row(0), filters.Filter)
         Next
-    End Sub
-
-    <Fact>
-    Public Sub HtmlFiltersKeepsEffectsWithoutATransition()
-        Dim text As String = "progid:DXImageTransform.Microsoft.Alpha(Opacity = 50) "
-        Dim filters = Shown(New HtmlFilters)
-        filters.Filter = text
-        Assert.Equal("Effects", filters.ComboBox1.Text)
-        Assert.Equal(text, filters.Filter)
     End Sub
 
     <Fact>
