@@ -58,6 +58,11 @@ Public Class ControlTests
         flow.Remove(0)
         flow.Removelast()
         Assert.Equal({"b"}, flow.ExFlow1.Controls.Cast(Of Control).Select(Function(c) c.Text))
+        ' Emptied and filled again, the array still tells the owner once a click.
+        flow.Removelast()
+        flow.Add("e")
+        CType(flow.ExFlow1.Controls(0), EXButton).PerformClick()
+        Assert.Equal({"click 1 b", "hover 1", "leave 1", "click 0 e"}, owner.Calls)
         flow.Reset()
         Assert.Equal(0, flow.GetControls)
     End Sub
@@ -113,6 +118,8 @@ Public Class ControlTests
         Raise(labels(1), "OnClick")
         Raise(labels(2), "OnMouseHover")
         Raise(labels(2), "OnMouseLeave")
+        labels.RemoveEventItem(owner, 1)
+        Raise(labels(1), "OnClick")
         Assert.Equal({"click 1 own", "hover 2", "leave 2"}, owner.Calls)
         labels.Removeitem(0)
         labels.Remove()
@@ -162,7 +169,12 @@ Public Class ControlTests
         AddHandler box.DblClick, Sub() clicks.Add("double")
         Raise(box, "OnClick")
         Raise(box, "OnDoubleClick")
-        Assert.Equal({"click", "double"}, clicks)
+        ' Focus leaving a child of the box validates the box.
+        Dim child As New TextBox
+        box.Controls.Add(child)
+        AddHandler box.Validated, Sub() clicks.Add("validated")
+        Raise(child, "OnLostFocus")
+        Assert.Equal({"click", "double", "validated"}, clicks)
     End Sub
 
     <Fact>
@@ -179,11 +191,25 @@ Public Class ControlTests
     End Sub
 
     <Fact>
+    Public Sub ControlsOutliveANewHandleAndCloseOffTheirForm()
+        For Each control As Control In {New FlowLab, New FontList, New SimpleFontList, New SmartPictureBox, New SmartPropertygrid, New SmartListview, New Saverlist}
+            Dim host As Control = Shown(control).Parent
+            GetType(Control).GetMethod("RecreateHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, Nothing)
+            Assert.False(control.IsDisposed)
+            CObj(control).Close()
+            Assert.True(control.IsDisposed)
+            Assert.Empty(host.Controls)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub RunscreenStartsTheScreensaverInPreview()
         Dim folder As String = TempFolder()
         Dim saver As String = IO.Path.Combine(folder, "saver.sh")
-        IO.File.WriteAllText(saver, "#!/bin/sh" & vbLf & "echo ""$@"" > """ & folder & "/$$.txt""" & vbLf & "exec sleep 30" & vbLf)
-        Process.Start("chmod", "+x " & saver).WaitForExit()
+        Dim quick As String = IO.Path.Combine(folder, "quick.sh")
+        IO.File.WriteAllText(quick, "#!/bin/sh" & vbLf & "echo ""$@"" > """ & folder & "/$$.txt""" & vbLf)
+        IO.File.WriteAllText(saver, IO.File.ReadAllText(quick) & "exec sleep 30" & vbLf)
+        Process.Start("chmod", "+x " & saver & " " & quick).WaitForExit()
         Dim screen = Shown(New Runscreen)
         Dim started = Function() IO.Directory.GetFiles(folder, "*.txt").Select(Function(f) CInt(IO.Path.GetFileNameWithoutExtension(f))).ToList()
         Dim running = Function() started().Where(Function(id) Process.GetProcesses().Any(Function(p) p.Id = id AndAlso Not p.HasExited)).Count()
@@ -194,6 +220,14 @@ Public Class ControlTests
         Assert.Equal({"/p" & screen.Handle.ToString(), "/p" & screen.Handle.ToString()}, started().Select(Function(id) IO.File.ReadAllText(IO.Path.Combine(folder, id & ".txt")).Trim()))
         screen.ScreensaverPath = ""
         Assert.False(screen.Visible)
+        Assert.True(Eventually(Function() running() = 0))
+        ' One that ended by itself is replaced all the same; Close ends the one running.
+        screen.ScreensaverPath = quick
+        Assert.True(Eventually(Function() started().Count = 3 AndAlso running() = 0))
+        screen.ScreensaverPath = saver
+        Assert.True(Eventually(Function() started().Count = 4 AndAlso running() = 1))
+        screen.Close()
+        Assert.True(screen.IsDisposed)
         Assert.True(Eventually(Function() running() = 0))
     End Sub
 End Class

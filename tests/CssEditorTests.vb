@@ -70,6 +70,10 @@ Public Class CssEditorTests
         Assert.Equal({"h1", ".x"}, dialog.CssSheet1.ListBox1.Items.Cast(Of String))
         Assert.Equal(DialogResult.OK, dialog.ShowDialog())
         Assert.Equal("h1 { COLOR: red; FONT-WEIGHT: bold }" & vbCrLf & ".x { COLOR: blue; FONT-SIZE: 12px }", dialog.SelectedSheet)
+        ' With the selection cleared the sheet stays as it was.
+        Dim sheet As String = dialog.SelectedSheet
+        dialog.CssSheet1.ListBox1.SelectedIndex = -1
+        Assert.Equal(sheet, dialog.SelectedSheet)
     End Sub
 
     <Fact>
@@ -84,6 +88,15 @@ Public Class CssEditorTests
                                                                      CType(list, ListBox).SelectedIndex = 0
                                                                  End Sub).Edit())
         Assert.Equal("Visible", shown)
+    End Sub
+
+    <Fact>
+    Public Sub ColorEditorGivesTheChosenColourAndKeepsTheOldAtCancel()
+        Dim host As New EditorHost(New CssFriend, "color")
+        PressWhenShown("Cancel")
+        Assert.Equal("#0000FF", New ColorEditor().EditValue(host, host, "#0000FF"))
+        PressWhenShown("OK")
+        Assert.Equal("#000000", New ColorEditor().EditValue(host, host, "#0000FF"))
     End Sub
 
     <Fact>
@@ -115,6 +128,8 @@ Public Class CssEditorTests
         Call New EditorHost(css, "BorderADesign", Sub(box)
                                                  Dim border = CType(box, BorderDesign)
                                                  Assert.Equal("red", border.Scrollbarcolordropdown1.Text)
+                                                 border.Scrollbarcolordropdown4.enablecolors = True
+                                                 Assert.Equal(border.Scrollbarcolordropdown1.Items.Count, border.Scrollbarcolordropdown4.Items.Count)
                                                  border.Tcmb.Text = "solid"
                                                  border.Btxt.Text = "2px"
                                              End Sub).Edit()
@@ -134,7 +149,10 @@ Public Class CssEditorTests
         Assert.Equal({"", "block", "inline", "list-item", "none"}, New EditorHost(css, "display").Choices())
         Assert.Equal({"", "normal", "bold", "bolder", "lighter"}, New EditorHost(css, "fontWeight").Choices())
         Assert.Equal({"", "none", "dotted", "dashed", "solid", "double", "groove", "ridge", "inset", "outset"}, New EditorHost(css, "borderLeftStyle").Choices())
-        ' Word spacing takes any length typed in.
+        ' Clip offers its own values and, like word spacing, takes any value typed in.
+        Dim clip As New EditorHost(css, "clip")
+        Assert.Equal({"", "auto"}, clip.Choices())
+        Assert.False(clip.PropertyDescriptor.Converter.GetStandardValuesExclusive(clip))
         Dim spacing As New EditorHost(css, "wordSpacing")
         Assert.False(spacing.PropertyDescriptor.Converter.GetStandardValuesSupported(spacing))
         css.wordSpacing = "4px"

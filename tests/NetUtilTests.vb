@@ -26,6 +26,7 @@ Public Class NetUtilTests
         IO.File.WriteAllText(coded, util.Encode("abc"))
         Assert.Equal("abc", util.DecodeFile(coded))
         Assert.Equal(util.EncodeByte(IO.File.ReadAllBytes(plain)), util.FileToBase64String(plain))
+        IO.File.Open(plain, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None).Dispose()
     End Sub
 
     <Fact>
@@ -37,6 +38,7 @@ Public Class NetUtilTests
         End Using
         Assert.Throws(Of ArgumentException)(Function() util.JpgCompressToBase64String(file, 5))
         Assert.Equal(Imaging.ImageFormat.Jpeg, util.ImageFromBase64String(util.JpgCompressToBase64String(file, 50)).RawFormat)
+        Assert.Equal(Imaging.ImageFormat.Png, util.ImageFromBase64String(util.ImageToBase64String(New Bitmap(4, 3), Imaging.ImageFormat.Png)).RawFormat)
         Using png As Image = Image.FromFile(file)
             Assert.Equal(Imaging.ImageFormat.Jpeg, util.ImageFromBase64String(util.ImageToBase64String(png, Imaging.ImageFormat.Jpeg)).RawFormat)
         End Using

@@ -74,6 +74,20 @@ Public Module UI
         timer.Start()
     End Sub
 
+    Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>
+    ''' Clicks the button of the next modal dialog that bears text, once the dialog is open.
+    ''' </summary>
+    Public Sub PressWhenShown(ByVal text As String, Optional ByVal first As Action(Of Form) = Nothing)
+        WhenShown(Of Form)(Sub(dialog)
+                               If first IsNot Nothing Then first(dialog)
+                               AllControls(dialog).OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
+                           End Sub)
+    End Sub
+
     Public Function TempFolder() As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(path)

@@ -5,20 +5,6 @@ Public Class WeldeBexTests
 
     Private Const PluginKey As String = "foldBCC4D1BB-EB0B-48F7-B2FF-F7CF56BE08C7"
 
-    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
-    ''' <summary>
-    ''' Clicks the button of the next modal dialog that bears text, once the dialog is open.
-    ''' </summary>
-    Private Shared Sub PressWhenShown(ByVal text As String, Optional ByVal first As Action(Of Form) = Nothing)
-        WhenShown(Of Form)(Sub(dialog)
-                               If first IsNot Nothing Then first(dialog)
-                               AllControls(dialog).OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
-                           End Sub)
-    End Sub
-
     <Fact>
     Public Sub ColorHelperConvertsBothWays()
         Assert.Equal(New HSV(85, 255, 255), ColorHelper.ConvertRgbToHsv(New RGB(0, 255, 0)))
@@ -93,6 +79,8 @@ Public Class WeldeBexTests
         Assert.Equal("<p>hi</p>", external.ReadDocument("page.htm"))
         PressWhenShown("OK")
         Assert.Null(external.ReadDocument("../secret.txt"))
+        browser.SetApp(folder.TrimEnd(IO.Path.DirectorySeparatorChar))
+        Assert.Equal("<p>hi</p>", external.ReadDocument("page.htm"))
     End Sub
 
     <Fact>
@@ -143,5 +131,11 @@ Public Class WeldeBexTests
         browser.Show()
         Assert.True(browser.Visible)
         Assert.Equal(0, browser.Parent.Controls.GetChildIndex(browser))
+        Dim host As Control = browser.Parent
+        GetType(Control).GetMethod("RecreateHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(browser, Nothing)
+        Assert.False(browser.IsDisposed)
+        browser.Close()
+        Assert.True(browser.IsDisposed)
+        Assert.DoesNotContain(browser, host.Controls.Cast(Of Control))
     End Sub
 End Class

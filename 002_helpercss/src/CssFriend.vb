@@ -182,7 +182,7 @@ Public Class CssFriend
         ' These passes remove a font family entry whose value is the literal word undefined.
         ' Replace compares case-sensitively by default, so only the upper-case property name is
         ' matched.
-        If InStr(1, strCssText, "FONT-FAMILY:undefined;") > 0 Then
+        If InStr(1, strCssText, "FONT-FAMILY: undefined;") > 0 Then
             strCssText = Replace(strCssText, "FONT-FAMILY: undefined;", "")
         End If
         ' This pass removes the entry when a line break follows it; the line break itself stays in

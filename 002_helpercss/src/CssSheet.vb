@@ -45,15 +45,15 @@ Public Class CssSheet
         End Get
     End Property
     Public Sub RefreshList()
+        ' Reset before the list is cleared, so the selection change that clearing raises doesn't
+        ' write the editor's text over whatever rule now has the old index.
+        _current = -1
         ListBox1.Items.Clear()
         Dim i As Integer
         For i = 0 To CType(css.ZenledorStyle.rules, mshtml.IHTMLStyleSheetRulesCollection).length - 1
             ' List position equals the rule index, which the selection handler relies on.
             ListBox1.Items.Add(css.Rule(i))
         Next
-        ' Reset so the next selection change doesn't write the editor's text over whatever rule
-        ' now has the old index.
-        _current = -1
 
     End Sub
     Private Sub ListBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.Click
@@ -69,7 +69,10 @@ Public Class CssSheet
         ' Cleared first so properties of the previous rule don't carry over into the new one.
         CssProperty1.css1.cssText = Nothing
         CssProperty1.ClearCss()
-        CssProperty1.css1.cssText = CType(CType(sheet, mshtml.IHTMLStyleSheet).rules.item(sender.selectedindex), mshtml.IHTMLStyleSheetRule).style.cssText
+        ' With no selection (-1) there is no rule to show.
+        If _current > -1 Then
+            CssProperty1.css1.cssText = CType(CType(sheet, mshtml.IHTMLStyleSheet).rules.item(sender.selectedindex), mshtml.IHTMLStyleSheetRule).style.cssText
+        End If
 
     End Sub
 End Class

@@ -100,7 +100,7 @@ Public Class EffectDropdown
 
                 Case "DXTDropShadow"
                     Dim effectstyles As DXTDropShadow = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Enabled) > 0, " Color = " & effectstyles.Color & ",", "") & "  OffX = " & effectstyles.OffX & ", OffY = " & effectstyles.OffY & " , Positive = " & effectstyles.Positive & " )"
+                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color & ",", "") & "  OffX = " & effectstyles.OffX & ", OffY = " & effectstyles.OffY & " , Positive = " & effectstyles.Positive & " )"
 
 
                 Case "CrEmboss"
@@ -171,8 +171,8 @@ Public Class EffectDropdown
     ''' Maps the combo box text, compared case-insensitively through LCase, to a filter name. Text
     ''' with no matching key returns "". Most keys carry a "microsoft." prefix and produce a
     ''' "progid:DXImageTransform.Microsoft." name. The keys "invert", "fliph", "flipv", "crblur" and
-    ''' "inteladditive" are matched without that prefix, and all of them except "crblur" produce
-    ''' names without "progid:".
+    ''' "inteladditive" are matched without that prefix, and all of them except "invert" and
+    ''' "crblur" produce names without "progid:".
     ''' </summary>
     Private Function geteffectfilter(ByVal fstring) As String
 
@@ -198,7 +198,7 @@ Public Class EffectDropdown
             Case Is = "microsoft.gradient"
                 geteffectfilter = "progid:DXImageTransform.Microsoft.gradient"
             Case Is = "invert"
-                geteffectfilter = "DXImageTransform.Microsoft.Invert"
+                geteffectfilter = "progid:DXImageTransform.Microsoft.Invert"
             Case Is = "microsoft.maskfilter"
                 geteffectfilter = "progid:DXImageTransform.Microsoft.MaskFilter"
             Case Is = "microsoft.matrix"

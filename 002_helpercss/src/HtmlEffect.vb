@@ -145,7 +145,7 @@ Public Class HtmlEffect
             Case "microsoft.gradient"
                 Return "progid:DXImageTransform.Microsoft.gradient"
             Case "invert", "microsoft.invert"
-                Return "DXImageTransform.Microsoft.Invert"     ' invert filter
+                Return "progid:DXImageTransform.Microsoft.Invert"     ' invert filter
             Case "microsoft.maskfilter"
                 Return "progid:DXImageTransform.Microsoft.MaskFilter"
 
@@ -169,7 +169,7 @@ Public Class HtmlEffect
             Case "microsoft.ndfxarteffects"
                 Return "progid:DXImageTransform.Microsoft.NDFXArtEffects"
 
-            Case "crblur"
+            Case "crblur", "microsoft.crblur"
                 Return "progid:DXImageTransform.Microsoft.CrBlur"
             Case "microsoft.cremboss"
                 Return "progid:DXImageTransform.Microsoft.CrEmboss"

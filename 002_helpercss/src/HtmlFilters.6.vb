@@ -163,7 +163,7 @@ Partial Public Class HtmlFilters
             Case "microsoft.gradient"
                 Return "progid:DXImageTransform.Microsoft.gradient"
             Case "invert"
-                Return "DXImageTransform.Microsoft.Invert"
+                Return "progid:DXImageTransform.Microsoft.Invert"
             Case "microsoft.maskfilter"
                 Return "progid:DXImageTransform.Microsoft.MaskFilter"
             Case "microsoft.matrix"

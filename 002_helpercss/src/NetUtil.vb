@@ -78,6 +78,7 @@ Public Class NetUtil
         ' empty array, and the result "".
         ReDim buf((CInt(fs.Length - 1)))
         fs.Read(buf, 0, CInt(fs.Length))
+        fs.Close()
 
         Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(buf)
         FileToBase64String = Convert.ToBase64String(str.ToArray)
@@ -108,6 +109,7 @@ Public Class NetUtil
         Try
             Dim img As System.Drawing.Image = Image.FromFile(path)
             img.Save(str, ici, eps)
+            img.Dispose()
             Dim buf As String = Convert.ToBase64String(str.ToArray)
             str.Close()
             Return buf
@@ -132,8 +134,8 @@ Public Class NetUtil
     End Function
     Public Function ImageFromBase64String(ByVal base64 As String) As System.Drawing.Image
         Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
+        ' The image reads from the stream for as long as it lives, so the stream stays open.
         Dim img As System.Drawing.Image = System.Drawing.Image.FromStream(str)
-        str.Close()
         Return img
     End Function
     Public Function IconFromBase64String(ByVal base64 As String) As System.Drawing.Icon

@@ -35,7 +35,8 @@ Partial Public Class Scrollbarcolordropdown
             ' DrawItem uses the item index to read WebColors, so the items must match WebColors in
             ' count and order.
             If value Then
-                ' Load items
+                ' Load items, replacing any already there
+                Items.Clear()
                 For Index As Integer = 0 To HtmlColors.Count - 1
                     Items.Add(HtmlColors(Index))
                 Next

@@ -63,14 +63,14 @@ Public Class ColorEditor
         Else
             ' The service is kept in a field; nothing else in this class reads it.
             instans = editorService    'IWindowsFormsEditorService
-            Dim dialog As New Form
-            ' Blocks until the form is closed; nothing is read back from the form.
-            editorService.ShowDialog(dialog)
+            Using dialog As New ColorDialog
+                ' Blocks until the dialog is closed. OK gives the chosen colour as #RRGGBB;
+                ' Cancel keeps the old value.
+                If dialog.ShowDialog() = DialogResult.OK Then value = ColorTranslator.ToHtml(Color.FromArgb(dialog.Color.ToArgb()))
+            End Using
 
             Try
-                ' The base editor returns the value it is given, so after the dialog the
-                ' result is always Nothing, whatever the old value was.
-                value = Nothing
+                ' The base editor returns the value it is given.
                 hje = MyBase.EditValue(context, provider, value) 'hje er values....
             Catch ex As Exception
                 hje = MyBase.EditValue(context, provider, value)
@@ -193,7 +193,7 @@ Public Class UIFellesEditor
             Case "clear"
                 _a = {"", "none", "left", "right", "both"}
             Case "clip"
-                _a = {"", "inside", "outside"}
+                _a = {"", "auto"}
             Case "cursor"
                 _a = {"", "auto", "hand", "crosshair", "default", "text", "help", "wait"}
             Case "overflow"
@@ -227,8 +227,11 @@ Public Class UIFellesEditor
         Return True
     End Function
 
+    ''' <summary>
+    ''' Clip also takes a shape typed in, such as rect(0px 50px 50px 0px).
+    ''' </summary>
     Public Overloads Overrides Function GetStandardValuesExclusive(ByVal context As System.ComponentModel.ITypeDescriptorContext) As Boolean
-        Return True
+        Return context.PropertyDescriptor.Name <> "clip"
     End Function
 End Class
 

@@ -12,19 +12,19 @@ Public Class Win32Functions
     Public Delegate Function EnumChildProc(ByVal hWnd As IntPtr, ByRef lParam As IntPtr) As Integer
 
     ' "user32", "GetWindow"
-    Public Declare Function GetWindow Lib "user32" Alias "GetWindow" (ByVal hWnd As IntPtr, ByVal wCmd As Long) As IntPtr
+    Public Declare Function GetWindow Lib "user32" Alias "GetWindow" (ByVal hWnd As IntPtr, ByVal wCmd As Integer) As IntPtr
 
     ' "user32", "SetForegroundWindow"
-    Public Declare Function SetForegroundWindow Lib "user32" Alias "SetForegroundWindow" (ByVal hwnd As Long) As Integer
+    Public Declare Function SetForegroundWindow Lib "user32" Alias "SetForegroundWindow" (ByVal hwnd As IntPtr) As Integer
 
     ' "user32", "SetWindowLongA"
-    Public Declare Function SetWindowLong Lib "user32" Alias "SetWindowLongA" (ByVal hwnd As Long, ByVal nIndex As Integer, ByVal dwNewLong As Integer) As Integer
+    Public Declare Function SetWindowLong Lib "user32" Alias "SetWindowLongA" (ByVal hwnd As IntPtr, ByVal nIndex As Integer, ByVal dwNewLong As Integer) As Integer
 
     ' "user32", "GetWindowLongA"
-    Public Declare Function GetWindowLong Lib "user32" Alias "GetWindowLongA" (ByVal hwnd As Long, ByVal nIndex As Integer) As Integer
+    Public Declare Function GetWindowLong Lib "user32" Alias "GetWindowLongA" (ByVal hwnd As IntPtr, ByVal nIndex As Integer) As Integer
 
     ' "user32", "SetParent"
-    Public Declare Function SetParent Lib "user32" Alias "SetParent" (ByVal hWndChild As Long, ByVal hWndNewParent As Long) As Long
+    Public Declare Function SetParent Lib "user32" Alias "SetParent" (ByVal hWndChild As IntPtr, ByVal hWndNewParent As IntPtr) As IntPtr
 
     ''' <summary>
     ''' Flags for the wFlags argument of SetWindowPos, combined with Or. SWP_FRAMECHANGED is needed
@@ -39,7 +39,7 @@ Public Class Win32Functions
     Public Const SWP_NOSENDCHANGING As Integer = &H400
 
     ' "user32", "SetWindowPos"
-    Public Declare Function SetWindowPos Lib "user32" Alias "SetWindowPos" (ByVal hwnd As Long, ByVal hWndInsertAfter As Long, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
+    Public Declare Function SetWindowPos Lib "user32" Alias "SetWindowPos" (ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
 
     ' "user32", "GetClassNameA"
     Public Declare Function GetClassName Lib "user32" Alias "GetClassNameA" (ByVal hWnd As IntPtr, ByVal lpClassName As StringBuilder, ByVal nMaxCount As Integer) As Integer
@@ -54,13 +54,13 @@ Public Class Win32Functions
     Public Declare Function SendMessageTimeout Lib "user32" Alias "SendMessageTimeoutA" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer, ByVal fuFlags As Integer, ByVal uTimeout As Integer, ByRef lpdwResult As Integer) As Integer
 
     ' "user32", "ShowWindow"
-    Public Declare Function ShowWindow Lib "user32" Alias "ShowWindow" (ByVal hWnd As Long, ByVal nCmdShow As Integer) As Boolean
+    Public Declare Function ShowWindow Lib "user32" Alias "ShowWindow" (ByVal hWnd As IntPtr, ByVal nCmdShow As Integer) As Boolean
 
     ' "user32.dll", "FindWindowA"
     Public Declare Function FindWindow Lib "user32.dll" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
 
     ' "user32.dll", "FindWindowExA"
-    Public Declare Function FindWindowEx Lib "user32.dll" Alias "FindWindowExA" (ByVal hWnd1 As IntPtr, ByVal hWnd2 As Integer, ByVal lpsz1 As String, ByVal lpsz2 As String) As IntPtr
+    Public Declare Function FindWindowEx Lib "user32.dll" Alias "FindWindowExA" (ByVal hWnd1 As IntPtr, ByVal hWnd2 As IntPtr, ByVal lpsz1 As String, ByVal lpsz2 As String) As IntPtr
 
     ' "user32", "PostMessageA"
     Public Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Boolean
@@ -90,13 +90,13 @@ Public Class Win32Functions
     Public Const WM_LBUTTONUP As Long = &H202
 
     ' "user32", "GetMenu"
-    Public Declare Function GetMenu Lib "user32" Alias "GetMenu" (ByVal hWnd As Long) As Long
+    Public Declare Function GetMenu Lib "user32" Alias "GetMenu" (ByVal hWnd As IntPtr) As IntPtr
 
     ' "user32", "GetMenuItemID"
-    Public Declare Function GetMenuItemID Lib "user32" Alias "GetMenuItemID" (ByVal hMenu As Long, ByVal nPos As Long) As Long
+    Public Declare Function GetMenuItemID Lib "user32" Alias "GetMenuItemID" (ByVal hMenu As IntPtr, ByVal nPos As Integer) As Integer
 
     ' "user32", "GetMenuStringA"
-    Public Declare Function GetMenuString Lib "user32" Alias "GetMenuStringA" (ByVal hMenu As Long, ByVal ByValwIDItem As Long, ByVal lpString As String, ByVal nMaxCount As Long, ByVal wFlag As Long) As Long
+    Public Declare Function GetMenuString Lib "user32" Alias "GetMenuStringA" (ByVal hMenu As IntPtr, ByVal ByValwIDItem As Integer, ByVal lpString As String, ByVal nMaxCount As Integer, ByVal wFlag As Integer) As Integer
 
     ''' <summary>
     ''' Flags for fuFlags of SendMessageTimeout, combined with Or. SMTO_ABORTIFHUNG returns at once
@@ -120,7 +120,7 @@ Public Class Win32Functions
     Public Declare Function GetWindowText Lib "user32.dll" Alias "GetWindowTextA" (ByVal hwnd As IntPtr, ByVal lpString As String, ByVal cch As Integer) As Integer
 
     ' "user32.dll","GetWindowTextLengthA"
-    Public Declare Function GetWindowTextLength Lib "user32.dll" Alias "GetWindowTextLengthA" (ByVal hwnd As Integer) As Integer
+    Public Declare Function GetWindowTextLength Lib "user32.dll" Alias "GetWindowTextLengthA" (ByVal hwnd As IntPtr) As Integer
 
     ' "user32.dll","GetClassNameA"
     Public Declare Function GetClassName Lib "user32.dll" Alias "GetClassNameA" (ByVal hwnd As IntPtr, ByVal lpClassName As String, ByVal nMaxCount As Integer) As Integer

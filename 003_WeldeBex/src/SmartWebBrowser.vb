@@ -30,10 +30,11 @@ Public Class SmartWebBrowser
     Public Event Pagedone As PagedoneEventHandler
     ''' <summary>
     ''' The page size and the output image size are given in different orders. The URL is loaded in
-    ''' a new hidden ExWebBrowser whose events replace those of any earlier one, and the capture
+    ''' a new hidden ExWebBrowser that replaces, and disposes, any earlier one, and the capture
     ''' happens in Cato_DocumentCompleted.
     ''' </summary>
     Public Sub CreateImagefromUrl(ByVal Pageurl As String, ByVal Pheight As Integer, ByVal Pwidth As Integer, ByVal IWidth As Integer, ByVal IHeight As Integer)
+        If Cato IsNot Nothing Then Cato.Dispose()
         Cato = New ExWebBrowser
         _Imageheight = IHeight
         _Imagewidth = IWidth
@@ -95,6 +96,7 @@ Public Class SmartWebBrowser
             If newsize IsNot Nothing Then
                 newsize.Dispose()
             End If
+            Ibitmap.Dispose()
         End Try
 
     End Sub
@@ -154,7 +156,7 @@ Public Class SmartWebBrowser
     End Sub
 
     Public Sub Close()
-        Me.Finalize()
+        Me.Dispose()
     End Sub
 
     Public ReadOnly Property Hwnd() As Integer
@@ -237,7 +239,7 @@ Public Class SmartWebBrowser
                 OnEnter(New EventArgs())
             End If
 
-        ElseIf (m.Msg = &H2 AndAlso Not (IsDisposed OrElse Disposing)) Then
+        ElseIf (m.Msg = &H2 AndAlso Not (IsDisposed OrElse Disposing OrElse RecreatingHandle)) Then
             ' Dispose if we're receiving WM_DESTROY and we haven't already been destroyed
             ' This makes sure we clean up after our window handle gets destroyed, even if it's destroyed
             ' externally (ie. via Spy++).
@@ -531,6 +533,7 @@ Friend Class ExWebBrowser
             If newsize IsNot Nothing Then
                 newsize.Dispose()
             End If
+            Ibitmap.Dispose()
         End Try
 
     End Sub

@@ -217,7 +217,7 @@ Public Function GetBrowseForFile() As String
             ' check for "plugins".
             baseFolder &= IO.Path.DirectorySeparatorChar
         End If
-        Dim fullPath As String = IO.Path.GetFullPath(pluginfolder & value)
+        Dim fullPath As String = IO.Path.GetFullPath(IO.Path.Combine(baseFolder, value))
         ' GetFullPath removes "..", so a value that climbs above the base folder fails this test.
         If Not fullPath.StartsWith(baseFolder, StringComparison.OrdinalIgnoreCase) Then
             Throw New UnauthorizedAccessException("The requested document is outside the plugin folder.")

@@ -32,6 +32,7 @@ Public Class Slide
         End Get
         Set(ByVal value As String)
 			_Imagefile = value
+			If _image IsNot Nothing Then _image.Dispose()
 			Try
 				' A failed load keeps the new path but clears the picture.
 				_image = Image.FromFile(Imagefile)

@@ -68,9 +68,9 @@ Public Class ButtonArray
         End If
     End Sub
     Public Sub AddEventItem(ByVal obj As Object, ByVal value As Integer)
-        ' The listener's handlers are attached only while the collection holds zero or one button,
-        ' so it is subscribed once when events are added for the first button.
-        If Count - 1 <= 0 Then
+        ' The listener's handlers are attached only while none is attached, so it is subscribed
+        ' once, when events are added for the first button.
+        If ArrayClickedEvent Is Nothing Then
             AddHandler ArrayClicked, AddressOf obj.ArrayClicked
             AddHandler ArrayMouseHover, AddressOf obj.ArrayMouseHover
             AddHandler ArrayMouseLeave, AddressOf obj.ArrayMouseLeave
@@ -85,7 +85,7 @@ Public Class ButtonArray
     End Sub
     Public Sub RemoveEventItem(ByVal obj As Object, ByVal value As Integer)
         Try
-            RemoveHandler Me.Item(value).Click, AddressOf obj.ArrayClicked
+            RemoveHandler Me.Item(value).Click, AddressOf MycontrolArray_click
         Catch ex As Exception
 
         End Try

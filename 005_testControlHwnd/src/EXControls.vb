@@ -44,7 +44,7 @@ Public Class EXButton
     Inherits System.Windows.Forms.Button
 
     Sub Close()
-        MyBase.Finalize()
+        Me.Dispose()
     End Sub
 End Class
 
@@ -55,6 +55,6 @@ Public Class EXlabel
     Inherits System.Windows.Forms.Label
 
     Sub Close()
-        MyBase.Finalize()
+        Me.Dispose()
     End Sub
 End Class

@@ -65,7 +65,7 @@ Partial Public Class FlowLab
     End Sub
 
     Public Sub [Close]()
-        Me.Finalize()
+        Me.Dispose()
     End Sub
 
     ''' <summary>

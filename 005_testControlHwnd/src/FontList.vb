@@ -111,7 +111,7 @@ Partial Public Class FontList
     End Sub
 
     Public Sub [Close]()
-        Me.Finalize()
+        Me.Dispose()
     End Sub
     ''' <summary>
     ''' Reading Handle creates the window handle if it does not exist yet.

@@ -57,7 +57,7 @@ Public Class SmartListview
                 ' already inside the control.
                 Me.OnEnter(New System.EventArgs())
             End If
-        ElseIf ((m.Msg = &H2 AndAlso Not Me.IsDisposed) AndAlso Not Me.Disposing) Then
+        ElseIf ((m.Msg = &H2 AndAlso Not Me.IsDisposed) AndAlso Not Me.Disposing AndAlso Not Me.RecreatingHandle) Then
             ' WM_DESTROY dispose self - required since some containers
             ' like .NET 1.1 and lesser aren't hosting controls as Children
             Me.Dispose()
@@ -74,7 +74,7 @@ Public Class SmartListview
         MyBase.Show()
     End Sub
     Sub Close()
-        MyBase.Finalize()
+        Me.Dispose()
     End Sub
     ''' <summary>
     ''' Reading Handle creates the window if it does not exist yet. In a 64-bit process, ToInt32

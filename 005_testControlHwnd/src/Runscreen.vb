@@ -72,9 +72,9 @@ Public Class Runscreen
         Try
             'Kill previous process
             If Not screenSaverProc Is Nothing Then
-                ' Only one screensaver process is kept: any earlier one is killed before a new
-                ' launch.
-                screenSaverProc.Kill()
+                ' Only one screensaver process is kept: any earlier one still running is killed
+                ' before a new launch.
+                If Not screenSaverProc.HasExited Then screenSaverProc.Kill()
                 screenSaverProc = Nothing
             End If
 
@@ -106,6 +106,8 @@ Public Class Runscreen
         MyBase.Show()
     End Sub
     Public Overloads Sub Close()
-        MyBase.Finalize()
+        ' An empty path ends the running screensaver.
+        ScreensaverPath = Nothing
+        Me.Dispose()
     End Sub
 End Class

@@ -34,6 +34,6 @@ Public Class Saverlist
         MyBase.Show()
     End Sub
     Public Overloads Sub Close()
-        MyBase.Finalize()
+        Me.Dispose()
     End Sub
 End Class

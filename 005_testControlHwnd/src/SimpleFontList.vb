@@ -75,7 +75,7 @@ Public Class SimpleFontList
 
 
     Public Overloads Sub Close()
-        MyBase.Finalize()
+        Me.Dispose()
 
     End Sub
 

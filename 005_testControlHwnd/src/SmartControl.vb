@@ -100,11 +100,10 @@ Public Class SmartControl
     End Sub
     Public Sub AddEventItem(ByVal obj As Object, ByVal value As Integer)
 
-        ' The collection-level events are hooked to obj only while the collection holds at most
-        ' one item, so a listener is subscribed once; the label's own events are wired on every
-        ' call. obj is late-bound and needs ArrayClicked, ArrayMouseHover and ArrayMouseLeave
-        ' members.
-        If Not Count - 1 > 0 Then
+        ' The collection-level events are hooked to obj only while no listener is hooked, so a
+        ' listener is subscribed once; the label's own events are wired on every call. obj is
+        ' late-bound and needs ArrayClicked, ArrayMouseHover and ArrayMouseLeave members.
+        If ArrayClickedEvent Is Nothing Then
             AddHandler ArrayClicked, AddressOf obj.ArrayClicked
             AddHandler ArrayMouseHover, AddressOf obj.ArrayMouseHover
             AddHandler ArrayMouseLeave, AddressOf obj.ArrayMouseLeave
@@ -120,7 +119,7 @@ Public Class SmartControl
     End Sub
     Public Sub RemoveEventItem(ByVal obj As Object, ByVal value As Integer)
         Try
-            RemoveHandler Me(value).Click, AddressOf obj.ArrayClicked
+            RemoveHandler Me(value).Click, AddressOf MycontrolArray_click
 
         Catch ex As Exception
 

@@ -135,7 +135,7 @@ Public Class SmartPictureBox : Inherits PictureBox
             If (Not Me.ContainsFocus()) Then
                 Me.OnEnter(New System.EventArgs())
             End If
-        ElseIf ((m.Msg = &H2 AndAlso Not Me.IsDisposed) AndAlso Not Me.Disposing) Then
+        ElseIf ((m.Msg = &H2 AndAlso Not Me.IsDisposed) AndAlso Not Me.Disposing AndAlso Not Me.RecreatingHandle) Then
             ' WM_DESTROY dispose self - required since some containers
             ' like .NET 1.1 and lesser aren't hosting controls as Children
             Me.Dispose()
@@ -164,7 +164,7 @@ Public Class SmartPictureBox : Inherits PictureBox
             Dim ce As New System.ComponentModel.CancelEventArgs
             Me.OnValidating(ce)
 
-            Dim c As System.Windows.Forms.ContainerControl = CType(CObj(Me), ContainerControl)
+            Dim c As System.Windows.Forms.ContainerControl = CType(Me.GetContainerControl(), ContainerControl)
 
             ' When validation is cancelled and an active control exists, focus goes back to it and
             ' Validated is not raised.
@@ -206,7 +206,7 @@ Public Class SmartPictureBox : Inherits PictureBox
         MyBase.Show()
     End Sub
     Sub Close()
-        MyBase.Finalize()
+        Me.Dispose()
     End Sub
     ReadOnly Property Hwnd() As Integer
         Get
@@ -265,6 +265,7 @@ Public Class SmartPictureBox : Inherits PictureBox
             Dim g As Graphics = Graphics.FromImage(bmp)
 
             g.DrawImage(img, 0, 0, bmp.Width, bmp.Height)
+            g.Dispose()
 
             Me.BackgroundImage = bmp
             ' Only the scaled copy is kept, so the loaded image can be released.

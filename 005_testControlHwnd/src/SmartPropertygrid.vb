@@ -21,7 +21,7 @@ Public Class SmartPropertygrid
     End Sub
 
     Sub Close()
-        MyBase.Finalize()
+        Me.Dispose()
     End Sub
 
     ''' <summary>
@@ -79,7 +79,7 @@ Public Class SmartPropertygrid
             If (Not Me.ContainsFocus()) Then
                 Me.OnEnter(New System.EventArgs())
             End If
-        ElseIf ((m.Msg = &H2 AndAlso Not Me.IsDisposed) AndAlso Not Me.Disposing) Then
+        ElseIf ((m.Msg = &H2 AndAlso Not Me.IsDisposed) AndAlso Not Me.Disposing AndAlso Not Me.RecreatingHandle) Then
             ' WM_DESTROY dispose self - required since some containers
             ' like .NET 1.1 and lesser aren't hosting controls as Children
             Me.Dispose()
