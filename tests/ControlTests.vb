@@ -194,7 +194,7 @@ Public Class ControlTests
     Public Sub ControlsOutliveANewHandleAndCloseOffTheirForm()
         For Each control As Control In {New FlowLab, New FontList, New SimpleFontList, New SmartPictureBox, New SmartPropertygrid, New SmartListview, New Saverlist}
             Dim host As Control = Shown(control).Parent
-            GetType(Control).GetMethod("RecreateHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, Nothing)
+            RecreateHandle(control)
             Assert.False(control.IsDisposed)
             CObj(control).Close()
             Assert.True(control.IsDisposed)

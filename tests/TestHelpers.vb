@@ -88,6 +88,13 @@ Public Module UI
                            End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Gives the control a new window, as the framework does when a style changes.
+    ''' </summary>
+    Public Sub RecreateHandle(ByVal control As Control)
+        GetType(Control).GetMethod("RecreateHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, Nothing)
+    End Sub
+
     Public Function TempFolder() As String
         Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(path)

@@ -132,7 +132,7 @@ Public Class WeldeBexTests
         Assert.True(browser.Visible)
         Assert.Equal(0, browser.Parent.Controls.GetChildIndex(browser))
         Dim host As Control = browser.Parent
-        GetType(Control).GetMethod("RecreateHandle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(browser, Nothing)
+        RecreateHandle(browser)
         Assert.False(browser.IsDisposed)
         browser.Close()
         Assert.True(browser.IsDisposed)
