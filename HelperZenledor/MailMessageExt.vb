@@ -17,12 +17,12 @@ Public Module MailMessageExt
         mailWriterType = systemNetAssembly.[GetType]("System.Net.Mail.MailWriter")
         ' Create FileStream for .eml file
         Using stream As New FileStream(FileName, FileMode.Create)
-            ' Get reflection info for MailWriter contructor
+            ' Get reflection info for MailWriter constructor
             ' Ctor(Stream)
-            Dim mailWriterContructor As ConstructorInfo = mailWriterType.GetConstructor(BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {GetType(Stream)}, Nothing)
+            Dim mailWriterConstructor As ConstructorInfo = mailWriterType.GetConstructor(BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {GetType(Stream)}, Nothing)
             ' Create MailWriter. Invoke Ctor(Stream)
             Dim mailWriter As Object
-            mailWriter = mailWriterContructor.Invoke(New Object() {stream})
+            mailWriter = mailWriterConstructor.Invoke(New Object() {stream})
             ' Get reflection info for Send(MailWriter) method
             Dim sendMethod As MethodInfo = GetType(MailMessage).GetMethod("Send", BindingFlags.NonPublic Or BindingFlags.Instance)
             ' Call MailMessage.Send(MailWriter, sendEnvelope, allowUnicode)

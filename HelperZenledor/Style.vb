@@ -11,7 +11,7 @@ Public Class Style
     ''' must be assigned first.
     ''' </summary>
     Public TextStyle As Alsing.SourceCode.TextStyle
-#Region " Consructors/Destructor "
+#Region " Constructors "
     Public Sub New(ByVal container As System.ComponentModel.IContainer)
         ' The container disposes this component when the container itself is disposed.
         container.Add(Me)

@@ -95,7 +95,7 @@ Friend Class modtag
         'This sub's purpose is to extract all the parameters of the tags and
         'assign them to descriptive variables
         ReDim FileTags(tagArray.GetUpperBound(0))
-        Dim l As Double
+        Dim l As Integer
 
         ' When called from ExtractTagsFromFile, tagArray is sTempTags itself, so the bound matches
         ' the entries read.
@@ -253,7 +253,7 @@ L0:
         For Each cTemp In sTempTag
             ' Only double quotes are tracked, so spaces inside single-quoted values still split
             ' parameters.
-            If cTemp = Chr(34).ToString Then
+            If cTemp = Chr(34) Then
                 If Not bQuotes Then
                     bQuotes = True
                 Else
@@ -274,7 +274,7 @@ L0:
                 If Not bQuotes Then
                     sb.Append(" ")
                 Else
-                    sb.Append(Chr(1).ToString)
+                    sb.Append(Chr(1))
                 End If
             End If
         Next
