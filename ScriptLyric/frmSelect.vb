@@ -13,23 +13,22 @@ Public Class Frmselect
     Public Property SelectedCaptionLines As New List(Of Slide)
     Private Property LoadedList As New List(Of Caption)
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        Dim dod As New XDocument
+        Dim doc As New XDocument
         Try
-            Dim txt As String = ""
             ' GetPage returns Nothing on a web or IO error. The StringReader then throws, and the
             ' outer Catch shows an empty grid.
-            txt = GetPage(sUrl)
+            Dim txt As String = GetPage(sUrl)
             Dim tReader = New StringReader(txt)
             Dim xSettings As New XmlReaderSettings With {.DtdProcessing = DtdProcessing.Parse, _
                                                          .XmlResolver = Nothing, _
                                                          .IgnoreWhitespace = True}
             Using xReader As XmlReader = XmlReader.Create(tReader, xSettings)
-                dod = XDocument.Load(xReader)
+                doc = XDocument.Load(xReader)
             End Using
 
             ' A captions element without a caption or start attribute throws here, which also
             ' leaves an empty grid.
-            Dim query = From captions In dod.Elements("swfcaptions").Elements("captions") _
+            Dim query = From captions In doc.Elements("swfcaptions").Elements("captions") _
             Select New Caption With {.Caption = captions.Attribute("caption").Value, _
                                      .Start = captions.Attribute("start").Value _
                                      }
@@ -138,8 +137,8 @@ Public Class Frmselect
                 n.Linenumber = i.ToString
                 If SelectedCaptionLines.Exists(Function(x) x.Linenumber = n.Linenumber) Then
                     If LoadedList(i).UseImage = False Then
-                        Dim iii As Integer = SelectedCaptionLines.FindIndex(Function(x) x.Linenumber = n.Linenumber)
-                        SelectedCaptionLines.RemoveAt(iii)
+                        Dim index As Integer = SelectedCaptionLines.FindIndex(Function(x) x.Linenumber = n.Linenumber)
+                        SelectedCaptionLines.RemoveAt(index)
                     End If
 
                 Else
