@@ -20,26 +20,26 @@ Public Class SmartWebBrowser
     Private _Imagewidth As Integer = 100
     Private _Image As Image
     Private _Bitmap As Bitmap
-    Private WithEvents Cato As ExWebBrowser
+    Private WithEvents CaptureBrowser As ExWebBrowser
     ''' <summary>
     ''' Set to True only by ANavigate and cleared in DocumentCompleted. A plain Navigate never sets
     ''' it.
     ''' </summary>
-    Public Busy As Boolean ' set 
+    Public Busy As Boolean
     Public Event PictureDone As PictureDoneEventhandler
     Public Event Pagedone As PagedoneEventHandler
     ''' <summary>
     ''' The page size and the output image size are given in different orders. The URL is loaded in
     ''' a new hidden ExWebBrowser that replaces, and disposes, any earlier one, and the capture
-    ''' happens in Cato_DocumentCompleted.
+    ''' happens in CaptureBrowser_DocumentCompleted.
     ''' </summary>
     Public Sub CreateImagefromUrl(ByVal Pageurl As String, ByVal Pheight As Integer, ByVal Pwidth As Integer, ByVal IWidth As Integer, ByVal IHeight As Integer)
-        If Cato IsNot Nothing Then Cato.Dispose()
-        Cato = New ExWebBrowser
+        If CaptureBrowser IsNot Nothing Then CaptureBrowser.Dispose()
+        CaptureBrowser = New ExWebBrowser
         _Imageheight = IHeight
         _Imagewidth = IWidth
-        Cato.Size = New Size(Pwidth, Pheight)
-        Cato.Navigate(Pageurl)
+        CaptureBrowser.Size = New Size(Pwidth, Pheight)
+        CaptureBrowser.Navigate(Pageurl)
     End Sub
     ''' <summary>
     ''' Each handler is attached on its own, so an object lacking one member still gets the other.
@@ -85,16 +85,16 @@ Public Class SmartWebBrowser
                 Marshal.Release(pUnk)
             End If
         End Try
-        Dim newsize As Graphics = Nothing
+        Dim scaledGraphics As Graphics = Nothing
         Try
-            newsize = Graphics.FromImage(Bitmap)
-            newsize.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            newsize.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
-            newsize.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-            newsize.DrawImage(Ibitmap, 0, 0, Bitmap.Width, Bitmap.Height)
+            scaledGraphics = Graphics.FromImage(Bitmap)
+            scaledGraphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+            scaledGraphics.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
+            scaledGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            scaledGraphics.DrawImage(Ibitmap, 0, 0, Bitmap.Width, Bitmap.Height)
         Finally
-            If newsize IsNot Nothing Then
-                newsize.Dispose()
+            If scaledGraphics IsNot Nothing Then
+                scaledGraphics.Dispose()
             End If
             Ibitmap.Dispose()
         End Try
@@ -218,7 +218,7 @@ Public Class SmartWebBrowser
                 ' Size comes from ImageWidth and Imageheigt, which default to 100x100.
                 _Bitmap = New Bitmap(_Imagewidth, _Imageheight)
                 DrawToBitmap(_Bitmap)
-                picDoc_refreshPicture(_Bitmap)
+                RefreshPicture(_Bitmap)
             End If
         Catch ex As Exception
         End Try
@@ -249,7 +249,7 @@ Public Class SmartWebBrowser
         MyBase.WndProc(m)
     End Sub
 
-    Private Sub picDoc_refreshPicture(ByVal im As Image)
+    Private Sub RefreshPicture(ByVal im As Image)
         _Image = im
         RaiseEvent PictureDone()
 
@@ -259,14 +259,14 @@ Public Class SmartWebBrowser
     ''' Parameter order differs: the page size is given height first and the image size width first.
     ''' For example, (url, 768, 1024, 200, 150) lays out a 1024x768 page and scales it to 200x150.
     ''' </summary>
-    Private Sub Cato_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles Cato.DocumentCompleted
-        ' The image is drawn while Cato is still alive, because drawing needs its ActiveX
-        ' instance. Cato is disposed only after handlers of PictureDone have run.
+    Private Sub CaptureBrowser_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles CaptureBrowser.DocumentCompleted
+        ' The image is drawn while CaptureBrowser is still alive, because drawing needs its ActiveX
+        ' instance. CaptureBrowser is disposed only after handlers of PictureDone have run.
         _Bitmap = New Bitmap(_Imagewidth, _Imageheight)
-        Cato.DrawToBitmap(_Bitmap)
+        CaptureBrowser.DrawToBitmap(_Bitmap)
         _Image = _Bitmap
         RaiseEvent PictureDone()
-        Cato.Dispose()
+        CaptureBrowser.Dispose()
     End Sub
 
     ' some spacial functions 
@@ -315,10 +315,9 @@ Public Class SmartWebBrowser
         Get
             Try
                 If _External Then
-                    Dim outstring As String = Nothing
-                    outstring = Me.Document.InvokeScript("BodyHtmlCode")
-                    outstring = (Replace(Replace(outstring, "=""File:///", "=""", , , CompareMethod.Binary), "=""file:///", "=""", , , CompareMethod.Binary))
-                    outstring = (Replace(Replace(outstring, "File:///", "", , , CompareMethod.Binary), "file:///", "", , , CompareMethod.Binary))
+                    Dim outstring As String = Me.Document.InvokeScript("BodyHtmlCode")
+                    outstring = Replace(Replace(outstring, "=""File:///", "=""", , , CompareMethod.Binary), "=""file:///", "=""", , , CompareMethod.Binary)
+                    outstring = Replace(Replace(outstring, "File:///", "", , , CompareMethod.Binary), "file:///", "", , , CompareMethod.Binary)
 
                     Return outstring
                 Else
@@ -333,10 +332,9 @@ Public Class SmartWebBrowser
         Get
             Try
                 If _External Then
-                    Dim outstring As String = Nothing
-                    outstring = Me.Document.InvokeScript("PopupHtmlCode")
-                    outstring = (Replace(Replace(outstring, "=""File:///", "=""", , , CompareMethod.Binary), "=""file:///", "=""", , , CompareMethod.Binary))
-                    outstring = (Replace(Replace(outstring, "File:///", "", , , CompareMethod.Binary), "file:///", "", , , CompareMethod.Binary))
+                    Dim outstring As String = Me.Document.InvokeScript("PopupHtmlCode")
+                    outstring = Replace(Replace(outstring, "=""File:///", "=""", , , CompareMethod.Binary), "=""file:///", "=""", , , CompareMethod.Binary)
+                    outstring = Replace(Replace(outstring, "File:///", "", , , CompareMethod.Binary), "file:///", "", , , CompareMethod.Binary)
 
                     Return outstring
                 Else
@@ -452,16 +450,15 @@ Public Class SmartWebBrowser
     Public Function Getrank(ByVal surl As String) As String
 
         Try
-            Dim rank As Object
-            rank = Google.CalculateChecksum(surl)
-            Dim request As String = "http://www.google.com/search?client=navclient-auto&ch=" & rank & "&features=Rank&q=info:" & surl
-            Dim page As New Net.WebClient
-            Dim ou5 As Object = page.DownloadString(request)
+            Dim checksum As String = Google.CalculateChecksum(surl)
+            Dim request As String = "http://www.google.com/search?client=navclient-auto&ch=" & checksum & "&features=Rank&q=info:" & surl
+            Dim client As New Net.WebClient
+            Dim response As String = client.DownloadString(request)
             ' The whole third colon-separated field is read as a number. For example,
             ' "Rank_1:1:10" gives "10/10". Any failure, including a non-number, returns Nothing.
-            Dim os As Object = Split(ou5, ":")
-            Dim oui As Int16 = CInt(os(2))
-            Return oui & "/10"
+            Dim fields() As String = Split(response, ":")
+            Dim rank As Int16 = CInt(fields(2))
+            Return rank & "/10"
 
         Catch ex As Exception
             Return Nothing
@@ -522,16 +519,16 @@ Friend Class ExWebBrowser
                 Marshal.Release(pUnk)
             End If
         End Try
-        Dim newsize As Graphics = Nothing
+        Dim scaledGraphics As Graphics = Nothing
         Try
-            newsize = Graphics.FromImage(Bitmap)
-            newsize.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-            newsize.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
-            newsize.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-            newsize.DrawImage(Ibitmap, 0, 0, Bitmap.Width, Bitmap.Height)
+            scaledGraphics = Graphics.FromImage(Bitmap)
+            scaledGraphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+            scaledGraphics.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
+            scaledGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            scaledGraphics.DrawImage(Ibitmap, 0, 0, Bitmap.Width, Bitmap.Height)
         Finally
-            If newsize IsNot Nothing Then
-                newsize.Dispose()
+            If scaledGraphics IsNot Nothing Then
+                scaledGraphics.Dispose()
             End If
             Ibitmap.Dispose()
         End Try

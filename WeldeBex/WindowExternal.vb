@@ -30,14 +30,14 @@ Dim pluginfolder As String
 Public ListOfSettings As IDictionary(Of String, String) = New Dictionary(Of String, String)
 Public ListOfFiles As IDictionary(Of String, String) = New Dictionary(Of String, String)
 
-Public Sub AddToListOfSettings(ByVal Value As String, ByVal Value1 As String)
+Public Sub AddToListOfSettings(ByVal Key As String, ByVal Value As String)
         Try
 ' This reserved key sets the plugin folder and is never stored in the list.
-if Value = "foldBCC4D1BB-EB0B-48F7-B2FF-F7CF56BE08C7" Then 
-pluginfolder = Value1 
+if Key = "foldBCC4D1BB-EB0B-48F7-B2FF-F7CF56BE08C7" Then 
+pluginfolder = Value 
 Else
             ' A duplicate key makes Add throw; the message is shown and the first value is kept.
-            ListOfSettings.Add(Value, Value1)
+            ListOfSettings.Add(Key, Value)
 End If
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -87,14 +87,14 @@ Public Function ListKeystoArray() As Array
 End Function
 
 
-Public Sub AddToListOfFiles(ByVal Value As String, ByVal Value1 As String)
+Public Sub AddToListOfFiles(ByVal Key As String, ByVal Value As String)
     Try
 
-        Value1 = Replace(Value1, "File:///", "")
-        Value1 = Replace(Value1, "file:///", "")
-        Value1 = Replace(Value1, "/", "\")
+        Value = Replace(Value, "File:///", "")
+        Value = Replace(Value, "file:///", "")
+        Value = Replace(Value, "/", "\")
 
-        ListOfFiles.Add(Value, Value1)
+        ListOfFiles.Add(Key, Value)
     Catch ex As Exception
         MsgBox(ex.Message)
     End Try
@@ -142,7 +142,7 @@ Public ReadOnly Property Getcolor() As String
         Dim color = ""
         ' Returns "" when the picker is cancelled.
         If Picker.ShowDialog() = DialogResult.OK Then
-            color = System.Drawing.ColorTranslator.ToHtml(Picker.SelectedColor).ToString
+            color = System.Drawing.ColorTranslator.ToHtml(Picker.SelectedColor)
         End If
 
         Return color
