@@ -20,15 +20,15 @@ Partial Public Class FlowLab
     ''' <summary>
     ''' Returns an empty string if TypeName throws.
     ''' </summary>
-    Public Function GetCastType(ByVal Man) As String
+    Public Function GetCastType(ByVal value) As String
 
         Dim ss As String = ""
         Try
-            ss = TypeName(Man).ToString
+            ss = TypeName(value)
         Catch ex As Exception
 
         End Try
-        Return ss.ToString
+        Return ss
     End Function
 
     ''' <summary>
@@ -38,7 +38,6 @@ Partial Public Class FlowLab
     Public Sub Reset()
 
         MycontrolArray.Clear()
-        MycontrolArray = Nothing
         MycontrolArray = New ButtonArray
         ExFlow1.Controls.Clear()
         MycontrolArray.SetOwner(Me.ExFlow1)
@@ -89,26 +88,25 @@ Partial Public Class FlowLab
     ''' </summary>
     Public Sub Add(ByVal Caption As String, Optional ByVal Filename1 As String = Nothing, Optional ByVal Filename2 As String = Nothing)
         Dim exbut As New EXButton
-        Dim ff As FontStyle
-        Dim FF1 As Font
-        Dim stripMargin As Padding = New Padding
+        Dim style As FontStyle
+        Dim buttonFont As Font
+        Dim buttonMargin As Padding = New Padding
         ' Only the top and left margins come from settings; right and bottom stay 0.
-        stripMargin.Top = ButtonMarginTop
-        stripMargin.Left = ButtonMarginLeft
+        buttonMargin.Top = ButtonMarginTop
+        buttonMargin.Left = ButtonMarginLeft
 
         exbut.Text = Caption
-        ff = New FontStyle
         If ButtonBold Then
-            ff = FontStyle.Bold
+            style = FontStyle.Bold
         Else
-            ff = FontStyle.Regular
+            style = FontStyle.Regular
         End If
         ' A new Font is built for every button from the current settings.
-        FF1 = New Font(ButtonFontname, ButtonFontSize, ff, System.Drawing.GraphicsUnit.Point)
-        exbut.Font = FF1
+        buttonFont = New Font(ButtonFontname, ButtonFontSize, style, System.Drawing.GraphicsUnit.Point)
+        exbut.Font = buttonFont
         exbut.ImageAlign = ButtonImageAlign
         exbut.FlatStyle = ButtonStyle
-        exbut.Margin = stripMargin
+        exbut.Margin = buttonMargin
         exbut.TextAlign = ButtenTextAlign
         exbut.ForeColor = Color.CornflowerBlue
         exbut.Height = ButtonHeight

@@ -5,17 +5,17 @@ Partial Public Class FontList
     Private familyName, familyNameAndStyle As String
     Private fontFamilies() As FontFamily
     Private privateFontCollection As Drawing.Text.PrivateFontCollection
-    Dim _gh As Boolean
+    Dim _useframe As Boolean
 
     Public Event SelectedChanged(ByVal item As String)
 
     Property Useframe As Boolean
         Get
-            Return _gh
+            Return _useframe
         End Get
 
         Set(ByVal value As Boolean)
-            _gh = value
+            _useframe = value
         End Set
     End Property
 
@@ -47,7 +47,7 @@ Partial Public Class FontList
                 FlowLab1.ExFlow1.Controls(FlowLab1.GetControls - 1).BackgroundImage = AddString(thisFontFamily, fontCount, style)
                 ' Tag carries the family name that FlowLab1_ArrClick later reports through
                 ' SelectedChanged.
-                FlowLab1.ExFlow1.Controls(FlowLab1.GetControls - 1).Tag = thisFontFamily.Name.ToString
+                FlowLab1.ExFlow1.Controls(FlowLab1.GetControls - 1).Tag = thisFontFamily.Name
 
             End If
         Next thisFontFamily
@@ -59,18 +59,18 @@ Partial Public Class FontList
         FlowLab1.Reset()
         Dim thisFontFamily As FontFamily
         Dim style As FontStyle
-        Dim lab As FontTtfList
+        Dim ttfList As FontTtfList
 
         Dim fontCount As Integer = 0
-        lab = New FontTtfList
-        lab.BuildList(value)
+        ttfList = New FontTtfList
+        ttfList.BuildList(value)
 
 
         ' A file that fails to load is skipped silently. Several files of one family appear as a
         ' single entry in Families.
-        For i = 0 To lab.List.Count - 1
+        For i = 0 To ttfList.List.Count - 1
             Try
-                privateFontCollection.AddFontFile(lab.List.Item(i))
+                privateFontCollection.AddFontFile(ttfList.List.Item(i))
             Catch ex As Exception
 
             End Try
@@ -91,7 +91,7 @@ Partial Public Class FontList
                 FlowLab1.ButtonStyle = FlatStyle.Flat
                 FlowLab1.Add(thisFontFamily.Name)
                 FlowLab1.ExFlow1.Controls(FlowLab1.GetControls - 1).BackgroundImage = AddString(thisFontFamily, fontCount, style)
-                FlowLab1.ExFlow1.Controls(FlowLab1.GetControls - 1).Tag = thisFontFamily.Name.ToString
+                FlowLab1.ExFlow1.Controls(FlowLab1.GetControls - 1).Tag = thisFontFamily.Name
 
             Catch ex As Exception
 

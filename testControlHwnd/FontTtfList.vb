@@ -32,16 +32,16 @@ Public Class FontTtfList
     ''' value itself or deeper levels are not. Calling again appends, so paths can repeat.
     ''' </summary>
     Public Sub BuildList(value As String)
-        Dim filedirs() As String = IO.Directory.GetDirectories(value)
-        Dim bb As String
+        Dim folders() As String = IO.Directory.GetDirectories(value)
+        Dim filename As String
 
-        For Each pp In filedirs
+        For Each folder In folders
 
 
-            Dim filenames() As String = IO.Directory.GetFiles(pp, "*.ttf")
+            Dim filenames() As String = IO.Directory.GetFiles(folder, "*.ttf")
 
-            For Each bb In filenames
-                Me.Paths.Add(bb)
+            For Each filename In filenames
+                Me.Paths.Add(filename)
 
             Next
 

@@ -3,7 +3,7 @@ Public Class Runscreen
     'This control fullscreen can be used to display desktop wallpaper.
 
     Dim screenSaverProc As Process = Nothing
-    Private screenSaverPath1 As String
+    Private _screensaverPath As String
 
     Sub New()
         ' This call is required by the Windows Form Designer.
@@ -16,7 +16,7 @@ Public Class Runscreen
 
     Public Property RunDesktopBackground() As String
         Get
-            Return screenSaverPath1
+            Return _screensaverPath
         End Get
         Set(ByVal Value As String)
             ' Windows property collection
@@ -27,8 +27,6 @@ Public Class Runscreen
             Dim Progman As IntPtr
             Dim SHELLDLL As IntPtr
             Dim FolderView As Object
-            Dim wuser As Win32Functions
-            wuser = New Win32Functions
             Try
                 ' Walks Progman, then SHELLDLL_DefView, then the SysListView32 named FolderView;
                 ' if any of them is missing, nothing is reparented and no screensaver starts.
@@ -40,7 +38,7 @@ Public Class Runscreen
                         If Not FolderView.Equals(IntPtr.Zero) Then
                             ' Reparenting into the desktop icon list view puts this control behind
                             ' the icons.
-                            Win32Functions.SetParent(CType(Me.Handle.ToInt32, System.IntPtr), CType(CType(FolderView, System.IntPtr), System.IntPtr))
+                            Win32Functions.SetParent(CType(Me.Handle.ToInt32, System.IntPtr), CType(FolderView, System.IntPtr))
                             ScreensaverPath = Value
                         End If
                     End If
@@ -55,11 +53,11 @@ Public Class Runscreen
     'property to set screensaver path
     Public Property ScreensaverPath() As String
         Get
-            Return screenSaverPath1
+            Return _screensaverPath
         End Get
         Set(ByVal Value As String)
             Me.Visible = True
-            screenSaverPath1 = Value
+            _screensaverPath = Value
             ' The /p switch with this control's handle asks the screensaver for preview mode drawn
             ' into this window; every assignment relaunches.
             LaunchScreensaver(" ""/p" + Me.Handle.ToString() + """")

@@ -25,15 +25,14 @@ Public Class SimpleFontList
         privateFontCollection = New System.Drawing.Text.PrivateFontCollection()
         ' Clear out any previous entries
         ListBox1.Items.Clear()
-        Dim fontFamiliesIndex As Integer = 0
-        Dim fApi As FontFamily
+        Dim family As FontFamily
         Dim fontStyle As FontStyle = FontStyle.Regular
 
-        For Each fApi In FontFamily.Families
+        For Each family In FontFamily.Families
             ' Only families with a Regular style are listed, so the Regular sample font built on
             ' selection exists.
-            If (fApi.IsStyleAvailable(fontStyle)) Then
-                ListBox1.Items.Add(fApi.Name)
+            If (family.IsStyleAvailable(fontStyle)) Then
+                ListBox1.Items.Add(family.Name)
             End If
         Next
     End Sub
@@ -46,7 +45,6 @@ Public Class SimpleFontList
         privateFontCollection = New System.Drawing.Text.PrivateFontCollection()
         ' Clear out any previous entries
         ListBox1.Items.Clear()
-        Dim fontFamiliesIndex As Integer = 0
         fonts = New FontTtfList()
         fonts.BuildList(value)
 
@@ -124,7 +122,7 @@ Public Class SimpleFontList
                 fontFamily = New FontFamily(Me.ListBox1.SelectedItem.ToString())
             End If
             Label1.Font = New Font(fontFamily, 22, FontStyle.Regular, GraphicsUnit.Pixel)
-            RaiseEvent SelectedChanged(fontFamily.Name.ToString)
+            RaiseEvent SelectedChanged(fontFamily.Name)
         End If
 
     End Sub
