@@ -2,7 +2,6 @@ Imports system.ComponentModel
 Imports system.Drawing.Design
 Imports System.Drawing
 Imports Microsoft.Win32
-Imports helpercss.fann
 ''' <summary>
 ''' Settings shown in the grid for Microsoft.Basicimage. All values are strings taken as typed, with
 ''' no range or format checks, and each stays Nothing until edited.

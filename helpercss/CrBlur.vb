@@ -2,7 +2,6 @@ Imports System.ComponentModel
 Imports system.Drawing.Design
 Imports System.Drawing
 Imports Microsoft.Win32
-Imports helpercss.fann
 ''' <summary>
 ''' Settings used for both the Microsoft.Blur and Microsoft.CrBlur selections in the panel.
 ''' </summary>

@@ -2,7 +2,6 @@ Imports system.ComponentModel
 Imports system.Drawing.Design
 Imports System.Drawing
 Imports Microsoft.Win32
-Imports helpercss.fann
 ''' <summary>
 ''' Settings used for both the Microsoft.Emboss and Microsoft.CrEmboss selections.
 ''' </summary>

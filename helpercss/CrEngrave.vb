@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports mshtml
-Imports ZenledorHtmlHelper
 
 ''' <summary>
 ''' Holds Engrave filter settings as text for the property grid. No setter parses or checks its

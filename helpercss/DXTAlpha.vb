@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports helpercss.fann
 ''' <summary>
 ''' Settings shown in the grid for Microsoft.Alpha. Every value is kept as a string with no parsing,
 ''' so the 0 to 100 ranges in the descriptions are never enforced here. An untouched property stays

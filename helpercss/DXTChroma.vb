@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports mshtml
-Imports ZenledorHtmlHelper
 
 ''' <summary>
 ''' Holds Chroma filter settings as text. Fields start as Nothing, and no setter checks what it

@@ -2,7 +2,6 @@ Imports System.ComponentModel.Design
 Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports System.Drawing.Design
-Imports ZenledorHtmlHelper
 Imports System.Drawing
 Imports System
 

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports mshtml
-Imports ZenledorHtmlHelper
 
 ''' <summary>
 ''' Holds drop shadow settings as text for the grid. No setter parses anything, so offsets and

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports mshtml
-Imports ZenledorHtmlHelper
 
 ''' <summary>
 ''' Holds Glow settings as text. Unlike most of the filter classes here, it has no Enabled

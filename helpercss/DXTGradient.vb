@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports mshtml
-Imports ZenledorHtmlHelper
 
 ''' <summary>
 ''' Holds gradient settings as text for the grid. Every property is in the Gradient Settings

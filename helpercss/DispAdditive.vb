@@ -1,5 +1,4 @@
 Imports mshtml
-Imports ZenledorHtmlHelper
 
 ''' <summary>
 ''' Holds settings as text. No property carries a grid attribute, so all of them appear under

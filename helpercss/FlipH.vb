@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports ZenledorHtmlHelper
 Imports mshtml
 
 ''' <summary>

@@ -1,4 +1,3 @@
-Imports helpercss.fann
 Imports mshtml
 ''' <summary>
 ''' Panel that lists effect names in ComboBox1 and shows a settings object for the chosen effect in

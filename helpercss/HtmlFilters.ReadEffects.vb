@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports ZenledorHtmlHelperDoc.axHtmlHelper
 Imports mshtml
 Partial Public Class HtmlFilters
     Inherits UserControl

@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports Microsoft.mshtml
+Imports mshtml
 
 Partial Public Class HtmlFilters
     Inherits System.Windows.Forms.UserControl

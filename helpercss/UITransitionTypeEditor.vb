@@ -1,4 +1,3 @@
-Imports System.Design
 Imports System.ComponentModel
 Imports System.Windows.Forms.Design
 Imports System.Windows.Forms
