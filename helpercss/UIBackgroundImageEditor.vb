@@ -28,12 +28,12 @@ Public Class UIBackgroundImageEditor
 		If context.Instance.GetType() Is GetType(CssFriend) Then
 			obj = DirectCast(context.Instance, CssFriend)
 		End If
-		Dim myShExampleTrip As New BackImage(EditorService)
+		Dim backImage As New BackImage(EditorService)
 		' For any other property name no drop-down is shown and the value comes back unchanged.
 		Select Case context.PropertyDescriptor.Name
 			Case "backgroundImage"
 
-				With myShExampleTrip
+				With backImage
 					' If loading fails, the box and savpath stay empty.
 					Try
 
@@ -47,8 +47,8 @@ Public Class UIBackgroundImageEditor
 
 				End With
 
-				EditorService.DropDownControl(myShExampleTrip)
-				With myShExampleTrip
+				EditorService.DropDownControl(backImage)
+				With backImage
 
                     ' Writes only when the path changed and is not empty, so clearing the box
                     ' never removes an existing image.
@@ -59,7 +59,7 @@ Public Class UIBackgroundImageEditor
 				End With
 
 			Case "listStyleImage"
-				With myShExampleTrip
+				With backImage
                     Try
                         .Label1.Text = "Marker Image"
                         .TextBox1.Text = Replace(Replace(obj.listStyleImage, "url(", ""), ")", "")
@@ -68,8 +68,8 @@ Public Class UIBackgroundImageEditor
                     End Try
 				End With
 
-				EditorService.DropDownControl(myShExampleTrip)
-				With myShExampleTrip
+				EditorService.DropDownControl(backImage)
+				With backImage
                     ' Same rule as for the background image: the value is written only if the path
                     ' changed and is not empty.
                     If savpath <> .TextBox1.Text And Len(.TextBox1.Text) > 0 Then

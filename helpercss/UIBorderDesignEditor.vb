@@ -30,8 +30,8 @@ Public Class UIBorderDesignEditor
 		End If
 		' Dropdowns 1 to 4 hold the top, left, right and bottom colours. The T, L, R and B
 		' controls hold the same sides' styles and widths.
-		Dim myShExampleTrip As New BorderDesign(EditorService)
-		With myShExampleTrip
+		Dim borderDesign As New BorderDesign(EditorService)
+		With borderDesign
 			.Scrollbarcolordropdown1.Text = obj.borderTopColor
 			.Scrollbarcolordropdown2.Text = obj.borderLeftColor
 			.Scrollbarcolordropdown3.Text = obj.borderRightColor
@@ -49,8 +49,8 @@ Public Class UIBorderDesignEditor
 
 		' DropDownControl blocks until the drop-down closes, so the reads below see the user's
 		' edits.
-		EditorService.DropDownControl(myShExampleTrip)
-		With myShExampleTrip
+		EditorService.DropDownControl(borderDesign)
+		With borderDesign
 
 			' All twelve values are written back, changed or not, using the same control-to-side
 			' mapping as when loading.

@@ -57,9 +57,9 @@ Public Class ColorEditor
             DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), _
                        IWindowsFormsEditorService)
 
-        Dim hje As Object
+        Dim result As Object
         If editorService Is Nothing Then
-            hje = MyBase.EditValue(context, provider, value)
+            result = MyBase.EditValue(context, provider, value)
         Else
             ' The service is kept in a field; nothing else in this class reads it.
             instans = editorService    'IWindowsFormsEditorService
@@ -71,12 +71,12 @@ Public Class ColorEditor
 
             Try
                 ' The base editor returns the value it is given.
-                hje = MyBase.EditValue(context, provider, value) 'hje er values....
+                result = MyBase.EditValue(context, provider, value)
             Catch ex As Exception
-                hje = MyBase.EditValue(context, provider, value)
+                result = MyBase.EditValue(context, provider, value)
             End Try
         End If
-        Return hje
+        Return result
     End Function
 End Class
 
@@ -115,10 +115,10 @@ Public Class VisebiletyEditor
             DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), _
                        IWindowsFormsEditorService)
 
-        Dim hje As Object
+        Dim result As Object
         If editorService Is Nothing Then
-            hje = MyBase.EditValue(context, provider, value)
-            Return hje
+            result = MyBase.EditValue(context, provider, value)
+            Return result
         End If
 
         Dim interntvalue As String
@@ -148,11 +148,11 @@ Public Class VisebiletyEditor
             ' On dismissal this is the preselected row's text, or an empty string when no row
             ' was selected.
             value = editor_control.Text
-            hje = MyBase.EditValue(context, provider, value) 'hje er values....
+            result = MyBase.EditValue(context, provider, value)
         Catch ex As Exception
-            hje = MyBase.EditValue(context, provider, value)
+            result = MyBase.EditValue(context, provider, value)
         End Try
-        Return hje
+        Return result
     End Function
 
 End Class
@@ -256,16 +256,14 @@ Public Class UIFontEditor
     <RefreshPropertiesAttribute(RefreshProperties.All)> _
     Public Overrides Function EditValue(context As System.ComponentModel.ITypeDescriptorContext, provider As System.IServiceProvider, value As Object) As Object
 
-        Dim ar3 As ArrayList
-
         Dim editorService As IWindowsFormsEditorService =
             DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), _
                        IWindowsFormsEditorService)
 
-        Dim hje As Object
+        Dim result As Object
         If editorService Is Nothing Then
-            hje = MyBase.EditValue(context, provider, value)
-            Return hje
+            result = MyBase.EditValue(context, provider, value)
+            Return result
         End If
 
         Dim interntvalue As String
@@ -275,13 +273,12 @@ Public Class UIFontEditor
         editor_control.Items.Clear()
         ' Taller than the visibility list, since this one can hold many families and scrolls.
         editor_control.Height = 130
-        ar3 = New ArrayList
 
         ' Picking the blank row returns an empty string as the new value.
         editor_control.Items.Add("")
         ' Filled again on each open, so fonts installed since the last edit also appear.
-        For Each ss1 As System.Drawing.FontFamily In System.Drawing.FontFamily.Families
-            editor_control.Items.Add(ss1.Name)
+        For Each family As System.Drawing.FontFamily In System.Drawing.FontFamily.Families
+            editor_control.Items.Add(family.Name)
         Next
 
         ' Nothing and empty strings skip preselection; Len treats Nothing as length 0.
@@ -295,11 +292,11 @@ Public Class UIFontEditor
         Try
             ' Read only after the drop-down has closed.
             value = editor_control.Text
-            hje = MyBase.EditValue(context, provider, value) 'hje er values....
+            result = MyBase.EditValue(context, provider, value)
         Catch ex As Exception
-            hje = MyBase.EditValue(context, provider, value)
+            result = MyBase.EditValue(context, provider, value)
         End Try
-        Return hje
+        Return result
     End Function
 
 End Class
