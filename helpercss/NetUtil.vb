@@ -9,42 +9,36 @@ Public Class NetUtil
             ' missing key leaves reg as Nothing, and the call below throws, which the Catch turns
             ' into the default.
             Dim reg = Registry.ClassesRoot.OpenSubKey(FileExtension.ToLower)
-            Dim mt = CStr(reg.GetValue("Content Type"))
+            Dim mimeType = CStr(reg.GetValue("Content Type"))
 
-            If mt Is Nothing Then
-                mt = DefMimeType
+            If mimeType Is Nothing Then
+                mimeType = DefMimeType
             End If
 
-            Return mt
+            Return mimeType
         Catch ex As Exception
             Return DefMimeType
         End Try
     End Function
 
     Public Function Encode(ByVal dec As String) As String
-        Dim bt(dec.Length) As Byte
         ' ASCII encoding replaces any character above 127 with "?", so only plain ASCII text
         ' round-trips.
-        bt = System.Text.Encoding.ASCII.GetBytes(dec)
-        Dim enc As String = Convert.ToBase64String(bt)
-        Return enc
+        Dim bt() As Byte = System.Text.Encoding.ASCII.GetBytes(dec)
+        Return Convert.ToBase64String(bt)
     End Function
     Public Function EncodeByte(ByVal bt() As Byte) As String
-        Dim enc As String = Convert.ToBase64String(bt)
-        Return enc
+        Return Convert.ToBase64String(bt)
     End Function
 
     Public Function Decode(ByVal enc As String) As String
         Dim bt() As Byte = Convert.FromBase64String(enc)
         ' Bytes above 127 decode to "?", for the same ASCII reason as Encode.
-        Dim dec As String = System.Text.Encoding.ASCII.GetString(bt)
-        Return dec
+        Return System.Text.Encoding.ASCII.GetString(bt)
     End Function
 
     Private Function DecodeToByte(ByVal enc As String) As Byte()
-        Dim bt() As Byte = Convert.FromBase64String(enc)
-
-        Return bt
+        Return Convert.FromBase64String(enc)
     End Function
     ''' <summary>
     ''' The file must hold base64 text. The result is its ASCII decoding.
@@ -66,7 +60,6 @@ Public Class NetUtil
         Dim Data As String
         Data = fs.ReadToEnd
         fs.Close()
-        fs.Close()
         Return Encode(Data)
     End Function
 
@@ -76,13 +69,11 @@ Public Class NetUtil
 
         ' CInt throws OverflowException for files of 2 GB or more. An empty file gives buf(-1), an
         ' empty array, and the result "".
-        ReDim buf((CInt(fs.Length - 1)))
+        ReDim buf(CInt(fs.Length - 1))
         fs.Read(buf, 0, CInt(fs.Length))
         fs.Close()
 
-        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(buf)
-        FileToBase64String = Convert.ToBase64String(str.ToArray)
-        str.Close()
+        FileToBase64String = Convert.ToBase64String(buf)
     End Function
     Private Function GetEncoderInfo(ByVal mimeType As String) As ImageCodecInfo
         Dim j As Integer
@@ -96,23 +87,23 @@ Public Class NetUtil
         Return Nothing
     End Function
     Public Function JpgCompressToBase64String(ByVal path As String, ByVal value As Integer) As String
-        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream
-        Dim qual As Imaging.Encoder = Imaging.Encoder.Quality
+        Dim stream As System.IO.MemoryStream = New System.IO.MemoryStream
+        Dim quality As Imaging.Encoder = Imaging.Encoder.Quality
         ' Quality is passed to the JPEG encoder as a Long. Values below 10 are rejected before any
         ' file is opened.
         If (value < 10) Then Throw New ArgumentException("Compression level must be between 10 and 100")
-        Dim eps As System.Drawing.Imaging.EncoderParameters = New EncoderParameters(1)
+        Dim encoderParams As System.Drawing.Imaging.EncoderParameters = New EncoderParameters(1)
 
-        eps.Param(0) = New EncoderParameter(qual, CType(value, Long))
+        encoderParams.Param(0) = New EncoderParameter(quality, CType(value, Long))
 
-        Dim ici As ImageCodecInfo = GetEncoderInfo("image/jpeg")
+        Dim jpegCodec As ImageCodecInfo = GetEncoderInfo("image/jpeg")
         Try
             Dim img As System.Drawing.Image = Image.FromFile(path)
-            img.Save(str, ici, eps)
+            img.Save(stream, jpegCodec, encoderParams)
             img.Dispose()
-            Dim buf As String = Convert.ToBase64String(str.ToArray)
-            str.Close()
-            Return buf
+            Dim base64 As String = Convert.ToBase64String(stream.ToArray)
+            stream.Close()
+            Return base64
         Catch ex As Exception
             ' Load or save errors are shown to the user and the caller gets Nothing.
             MsgBox(ex.Message)
@@ -121,34 +112,34 @@ Public Class NetUtil
 
     End Function
     Public Function ImageToBase64String(ByVal image As System.Drawing.Image, ByVal format As System.Drawing.Imaging.ImageFormat) As String
-        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream
-        image.Save(str, format)
-        ImageToBase64String = Convert.ToBase64String(str.ToArray)
-        str.Close()
+        Dim stream As System.IO.MemoryStream = New System.IO.MemoryStream
+        image.Save(stream, format)
+        ImageToBase64String = Convert.ToBase64String(stream.ToArray)
+        stream.Close()
     End Function
     Public Function IconToBase64String(ByVal image As Icon) As String
-        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream
-        image.Save(str)
-        IconToBase64String = Convert.ToBase64String(str.ToArray)
-        str.Close()
+        Dim stream As System.IO.MemoryStream = New System.IO.MemoryStream
+        image.Save(stream)
+        IconToBase64String = Convert.ToBase64String(stream.ToArray)
+        stream.Close()
     End Function
     Public Function ImageFromBase64String(ByVal base64 As String) As System.Drawing.Image
-        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
+        Dim stream As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
         ' The image reads from the stream for as long as it lives, so the stream stays open.
-        Dim img As System.Drawing.Image = System.Drawing.Image.FromStream(str)
+        Dim img As System.Drawing.Image = System.Drawing.Image.FromStream(stream)
         Return img
     End Function
     Public Function IconFromBase64String(ByVal base64 As String) As System.Drawing.Icon
-        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
-        Dim img As New Icon(str)
-        str.Close()
-        Return img
+        Dim stream As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
+        Dim icon As New Icon(stream)
+        stream.Close()
+        Return icon
     End Function
     Public Function CursorFromBase64String(ByVal base64 As String) As Windows.Forms.Cursor
-        Dim str As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
-        Dim img As New Cursor(str)
-        str.Close()
-        Return img
+        Dim stream As System.IO.MemoryStream = New System.IO.MemoryStream(Convert.FromBase64String(base64))
+        Dim cursor As New Cursor(stream)
+        stream.Close()
+        Return cursor
     End Function
 
 End Class
