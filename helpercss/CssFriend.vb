@@ -30,44 +30,43 @@ Public Class CssFriend
         Dim strCssText As String
         Dim objInstr As Object
         With _Css.Style
-            ' Len of Nothing is 0, so an empty string and Nothing both give Nothing here. IIf
-            ' evaluates both branches, so CStr runs even when its result is discarded.
-            .backgroundAttachment = IIf(Len(backgroundAttachment) > 0, CStr(backgroundAttachment), Nothing)
+            ' Len of Nothing is 0, so an empty string and Nothing both give Nothing here.
+            .backgroundAttachment = IIf(Len(backgroundAttachment) > 0, backgroundAttachment, Nothing)
             ' Written only when the value is not Nothing. A Nothing value leaves whatever the
             ' helper already holds for backgroundColor, and an empty string is passed on as it is.
-            If Not backgroundColor Is Nothing = True Then .backgroundColor = IIf(Not backgroundColor Is Nothing, CStr(backgroundColor), Nothing)
+            If Not backgroundColor Is Nothing = True Then .backgroundColor = IIf(Not backgroundColor Is Nothing, backgroundColor, Nothing)
             ' These three, and cursor below, pass an empty string rather than Nothing when the
             ' property is Nothing.
-            .backgroundImage = IIf(Not backgroundImage Is Nothing, CStr(backgroundImage), "")
-            .backgroundPositionX = IIf(Not backgroundPositionX Is Nothing, CStr(backgroundPositionX), "")
-            .backgroundPositionY = IIf(Not backgroundPositionY Is Nothing, CStr(backgroundPositionY), "")
-            .backgroundRepeat = IIf(Len(backgroundRepeat) > 0, CStr(backgroundRepeat), Nothing)
-            .borderBottomColor = IIf(Len(borderBottomColor) > 0, CStr(borderBottomColor), Nothing)
-            .borderBottomStyle = IIf(Len(borderBottomStyle) > 0, CStr(borderBottomStyle), Nothing)
-            .borderBottomWidth = IIf(Len(borderBottomWidth) > 0, CStr(borderBottomWidth), Nothing)
-            .borderLeftColor = IIf(Len(borderLeftColor) > 0, CStr(borderLeftColor), Nothing)
-            .borderLeftStyle = IIf(Len(borderLeftStyle) > 0, CStr(borderLeftStyle), Nothing)
-            .borderLeftWidth = IIf(Len(borderLeftWidth) > 0, CStr(borderLeftWidth), Nothing)
-            .borderRightColor = IIf(Len(borderRightColor) > 0, CStr(borderRightColor), Nothing)
-            .borderRightStyle = IIf(Len(borderRightStyle) > 0, CStr(borderRightStyle), Nothing)
-            .borderRightWidth = IIf(Len(borderRightWidth) > 0, CStr(borderRightWidth), Nothing)
-            .borderTopColor = IIf(Len(borderTopColor) > 0, CStr(borderTopColor), Nothing)
-            .borderTopStyle = IIf(Len(borderTopStyle) > 0, CStr(borderTopStyle), Nothing)
-            .borderTopWidth = IIf(Len(borderTopWidth) > 0, CStr(borderTopWidth), Nothing)
-            .clear = IIf(Len(clear) > 0, CStr(clear), Nothing)
-            .clip = IIf(Len(clip) > 0, CStr(clip), Nothing)
+            .backgroundImage = IIf(Not backgroundImage Is Nothing, backgroundImage, "")
+            .backgroundPositionX = IIf(Not backgroundPositionX Is Nothing, backgroundPositionX, "")
+            .backgroundPositionY = IIf(Not backgroundPositionY Is Nothing, backgroundPositionY, "")
+            .backgroundRepeat = IIf(Len(backgroundRepeat) > 0, backgroundRepeat, Nothing)
+            .borderBottomColor = IIf(Len(borderBottomColor) > 0, borderBottomColor, Nothing)
+            .borderBottomStyle = IIf(Len(borderBottomStyle) > 0, borderBottomStyle, Nothing)
+            .borderBottomWidth = IIf(Len(borderBottomWidth) > 0, borderBottomWidth, Nothing)
+            .borderLeftColor = IIf(Len(borderLeftColor) > 0, borderLeftColor, Nothing)
+            .borderLeftStyle = IIf(Len(borderLeftStyle) > 0, borderLeftStyle, Nothing)
+            .borderLeftWidth = IIf(Len(borderLeftWidth) > 0, borderLeftWidth, Nothing)
+            .borderRightColor = IIf(Len(borderRightColor) > 0, borderRightColor, Nothing)
+            .borderRightStyle = IIf(Len(borderRightStyle) > 0, borderRightStyle, Nothing)
+            .borderRightWidth = IIf(Len(borderRightWidth) > 0, borderRightWidth, Nothing)
+            .borderTopColor = IIf(Len(borderTopColor) > 0, borderTopColor, Nothing)
+            .borderTopStyle = IIf(Len(borderTopStyle) > 0, borderTopStyle, Nothing)
+            .borderTopWidth = IIf(Len(borderTopWidth) > 0, borderTopWidth, Nothing)
+            .clear = IIf(Len(clear) > 0, clear, Nothing)
+            .clip = IIf(Len(clip) > 0, clip, Nothing)
             ' Both Nothing and an empty string end as Nothing. The test lets "" through, but the
             ' inner IIf turns it into Nothing.
             If Not color Is Nothing Or Len(color) > 0 Then
-                .color = IIf(Len(color) > 0, CStr(color), Nothing)
+                .color = IIf(Len(color) > 0, color, Nothing)
             Else
                 .color = Nothing
             End If
-            .cursor = IIf(Not cursor Is Nothing, CStr(cursor), "")
-            .display = IIf(Len(display) > 0, CStr(display), Nothing)
+            .cursor = IIf(Not cursor Is Nothing, cursor, "")
+            .display = IIf(Len(display) > 0, display, Nothing)
             ' Written only when the value is not Nothing. A Nothing filter leaves the helper's
             ' filter as it was, while an empty string is passed on.
-            If Not filter Is Nothing Then .filter = IIf(Not filter Is Nothing, CStr(filter), Nothing)
+            If Not filter Is Nothing Then .filter = IIf(Not filter Is Nothing, filter, Nothing)
 
             ' In VB, comparing Nothing to "" with = gives True, so this branch also catches
             ' Nothing. Every empty or Nothing font family reaches the helper as Nothing, and only
@@ -76,23 +75,23 @@ Public Class CssFriend
                 If fontFamily = "" Then
                     .fontFamily = Nothing
                 Else
-                    .fontFamily = IIf(Len(fontFamily) > 0, CStr(fontFamily), Nothing)
+                    .fontFamily = IIf(Len(fontFamily) > 0, fontFamily, Nothing)
                 End If
             Else
                 _Css.Style.fontFamily = Nothing
             End If
 
-            .fontSize = IIf(Len(fontSize) > 0, CStr(fontSize), Nothing)
-            .fontStyle = IIf(Len(fontStyle) > 0, CStr(fontStyle), Nothing)
-            .fontVariant = IIf(Len(fontVariant) > 0, CStr(fontVariant), Nothing)
-            .fontWeight = IIf(Len(fontWeight) > 0, CStr(fontWeight), Nothing)
+            .fontSize = IIf(Len(fontSize) > 0, fontSize, Nothing)
+            .fontStyle = IIf(Len(fontStyle) > 0, fontStyle, Nothing)
+            .fontVariant = IIf(Len(fontVariant) > 0, fontVariant, Nothing)
+            .fontWeight = IIf(Len(fontWeight) > 0, fontWeight, Nothing)
             ' Unlike left and width, a Nothing height writes nothing at all, so the helper keeps
             ' its current height. An empty string writes "".
             If Not height Is Nothing Or Len(height) > 0 Then
                 If height = "" Then
                     .height = ""
                 Else
-                    .height = IIf(Not height Is Nothing, CStr(height), "")
+                    .height = IIf(Not height Is Nothing, height, "")
                 End If
             End If
             ' An empty string writes "" while Nothing writes Nothing. The top and width blocks
@@ -101,67 +100,67 @@ Public Class CssFriend
                 If left = "" Then
                     .left = ""
                 Else
-                    .left = IIf(Len(left) > 0, CStr(left), Nothing)
+                    .left = IIf(Len(left) > 0, left, Nothing)
                 End If
             Else
                 .left = Nothing
             End If
-            .letterSpacing = IIf(Len(letterSpacing) > 0, CStr(letterSpacing), Nothing)
-            .lineHeight = IIf(Len(lineHeight) > 0, CStr(lineHeight), Nothing)
-            .listStyle = IIf(Len(listStyle) > 0, CStr(listStyle), Nothing)
-            .listStyleImage = IIf(Len(listStyleImage) > 0, CStr(listStyleImage), Nothing)
-            .listStylePosition = IIf(Len(listStylePosition) > 0, CStr(listStylePosition), Nothing)
-            .listStyleType = IIf(Len(listStyleType) > 0, CStr(listStyleType), Nothing)
+            .letterSpacing = IIf(Len(letterSpacing) > 0, letterSpacing, Nothing)
+            .lineHeight = IIf(Len(lineHeight) > 0, lineHeight, Nothing)
+            .listStyle = IIf(Len(listStyle) > 0, listStyle, Nothing)
+            .listStyleImage = IIf(Len(listStyleImage) > 0, listStyleImage, Nothing)
+            .listStylePosition = IIf(Len(listStylePosition) > 0, listStylePosition, Nothing)
+            .listStyleType = IIf(Len(listStyleType) > 0, listStyleType, Nothing)
             ' The shorthand is written before the four sides, so each side value is applied after
             ' it. padding, listStyle and textDecoration are likewise written before their parts.
-            .margin = IIf(Len(margin) > 0, CStr(margin), Nothing)
-            .marginBottom = IIf(Len(marginBottom) > 0, CStr(marginBottom), Nothing)
-            .marginLeft = IIf(Len(marginLeft) > 0, CStr(marginLeft), Nothing)
-            .marginRight = IIf(Len(marginRight) > 0, CStr(marginRight), Nothing)
-            .marginTop = IIf(Len(marginTop) > 0, CStr(marginTop), Nothing)
-            .overflow = IIf(Len(overflow) > 0, CStr(overflow), Nothing)
-            .padding = IIf(Len(padding) > 0, CStr(padding), Nothing)
-            .paddingBottom = IIf(Len(paddingBottom) > 0, CStr(paddingBottom), Nothing)
-            .paddingLeft = IIf(Len(paddingLeft) > 0, CStr(paddingLeft), Nothing)
-            .paddingRight = IIf(Len(paddingRight) > 0, CStr(paddingRight), Nothing)
-            .paddingTop = IIf(Len(paddingTop) > 0, CStr(paddingTop), Nothing)
-            .pageBreakAfter = IIf(Len(pageBreakAfter) > 0, CStr(pageBreakAfter), Nothing)
-            .pageBreakBefore = IIf(Len(pageBreakBefore) > 0, CStr(pageBreakBefore), Nothing)
-            .position = IIf(Len(position) > 0, CStr(position), Nothing)
-            .styleFloat = IIf(Len(styleFloat) > 0, CStr(styleFloat), Nothing)
-            .textAlign = IIf(Len(textAlign) > 0, CStr(textAlign), Nothing)
-            .textDecoration = IIf(Len(textDecoration) > 0, CStr(textDecoration), Nothing)
-            .textDecorationBlink = IIf(Len(textDecorationBlink) > 0, CStr(textDecorationBlink), Nothing)
-            .textDecorationLineThrough = IIf(Len(textDecorationLineThrough) > 0, CStr(textDecorationLineThrough), Nothing)
-            .textDecorationNone = IIf(Len(textDecorationNone) > 0, CStr(textDecorationNone), Nothing)
-            .textDecorationOverline = IIf(Len(textDecorationOverline) > 0, CStr(textDecorationOverline), Nothing)
-            .textDecorationUnderline = IIf(Len(textDecorationUnderline) > 0, CStr(textDecorationUnderline), Nothing)
-            .textIndent = IIf(Len(textIndent) > 0, CStr(textIndent), Nothing)
-            .textTransform = IIf(Len(textTransform) > 0, CStr(textTransform), Nothing)
+            .margin = IIf(Len(margin) > 0, margin, Nothing)
+            .marginBottom = IIf(Len(marginBottom) > 0, marginBottom, Nothing)
+            .marginLeft = IIf(Len(marginLeft) > 0, marginLeft, Nothing)
+            .marginRight = IIf(Len(marginRight) > 0, marginRight, Nothing)
+            .marginTop = IIf(Len(marginTop) > 0, marginTop, Nothing)
+            .overflow = IIf(Len(overflow) > 0, overflow, Nothing)
+            .padding = IIf(Len(padding) > 0, padding, Nothing)
+            .paddingBottom = IIf(Len(paddingBottom) > 0, paddingBottom, Nothing)
+            .paddingLeft = IIf(Len(paddingLeft) > 0, paddingLeft, Nothing)
+            .paddingRight = IIf(Len(paddingRight) > 0, paddingRight, Nothing)
+            .paddingTop = IIf(Len(paddingTop) > 0, paddingTop, Nothing)
+            .pageBreakAfter = IIf(Len(pageBreakAfter) > 0, pageBreakAfter, Nothing)
+            .pageBreakBefore = IIf(Len(pageBreakBefore) > 0, pageBreakBefore, Nothing)
+            .position = IIf(Len(position) > 0, position, Nothing)
+            .styleFloat = IIf(Len(styleFloat) > 0, styleFloat, Nothing)
+            .textAlign = IIf(Len(textAlign) > 0, textAlign, Nothing)
+            .textDecoration = IIf(Len(textDecoration) > 0, textDecoration, Nothing)
+            .textDecorationBlink = IIf(Len(textDecorationBlink) > 0, textDecorationBlink, Nothing)
+            .textDecorationLineThrough = IIf(Len(textDecorationLineThrough) > 0, textDecorationLineThrough, Nothing)
+            .textDecorationNone = IIf(Len(textDecorationNone) > 0, textDecorationNone, Nothing)
+            .textDecorationOverline = IIf(Len(textDecorationOverline) > 0, textDecorationOverline, Nothing)
+            .textDecorationUnderline = IIf(Len(textDecorationUnderline) > 0, textDecorationUnderline, Nothing)
+            .textIndent = IIf(Len(textIndent) > 0, textIndent, Nothing)
+            .textTransform = IIf(Len(textTransform) > 0, textTransform, Nothing)
             If Not top Is Nothing Then
                 If top = "" Then
                     .top = ""
                 Else
-                    .top = IIf(Len(top) > 0, CStr(top), Nothing)
+                    .top = IIf(Len(top) > 0, top, Nothing)
                 End If
             Else
                 .top = Nothing
             End If
-            .verticalAlign = IIf(Len(verticalAlign) > 0, CStr(verticalAlign), Nothing)
-            .visibility = IIf(Len(visibility) > 0, CStr(visibility), Nothing)
-            .whiteSpace = IIf(Len(whiteSpace) > 0, CStr(whiteSpace), Nothing)
+            .verticalAlign = IIf(Len(verticalAlign) > 0, verticalAlign, Nothing)
+            .visibility = IIf(Len(visibility) > 0, visibility, Nothing)
+            .whiteSpace = IIf(Len(whiteSpace) > 0, whiteSpace, Nothing)
 
             If Not width Is Nothing Or Len(width) > 0 Then
                 If width = "" Then
                     .width = ""
                 Else
-                    .width = IIf(Len(width) > 0, CStr(width), Nothing)
+                    .width = IIf(Len(width) > 0, width, Nothing)
                 End If
             Else
                 .width = Nothing
             End If
-            .wordSpacing = IIf(Len(wordSpacing) > 0, CStr(wordSpacing), Nothing)
-            .zIndex = IIf(Len(zIndex) > 0, CStr(zIndex), Nothing)
+            .wordSpacing = IIf(Len(wordSpacing) > 0, wordSpacing, Nothing)
+            .zIndex = IIf(Len(zIndex) > 0, zIndex, Nothing)
         End With
         ' The scrollbar colours are never set through the helper. They are appended to its text
         ' here, and CssScrollbarText starts every entry with "; ".
