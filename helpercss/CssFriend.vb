@@ -34,7 +34,7 @@ Public Class CssFriend
             .backgroundAttachment = IIf(Len(backgroundAttachment) > 0, backgroundAttachment, Nothing)
             ' Written only when the value is not Nothing. A Nothing value leaves whatever the
             ' helper already holds for backgroundColor, and an empty string is passed on as it is.
-            If Not backgroundColor Is Nothing = True Then .backgroundColor = IIf(Not backgroundColor Is Nothing, backgroundColor, Nothing)
+            If Not backgroundColor Is Nothing Then .backgroundColor = IIf(Not backgroundColor Is Nothing, backgroundColor, Nothing)
             ' These three, and cursor below, pass an empty string rather than Nothing when the
             ' property is Nothing.
             .backgroundImage = IIf(Not backgroundImage Is Nothing, backgroundImage, "")
@@ -225,8 +225,8 @@ Public Class CssFriend
             ' Not binds looser than the comparison, so this reads Not ((x Is Nothing) = True). The
             ' value is copied only when the helper returns one; otherwise the property keeps its
             ' previous value.
-            If Not .backgroundColor Is Nothing = True Then backgroundColor = CStr(.backgroundColor)
-            If Not .backgroundImage Is Nothing = True Then backgroundImage = CStr(.backgroundImage)
+            If Not .backgroundColor Is Nothing Then backgroundColor = CStr(.backgroundColor)
+            If Not .backgroundImage Is Nothing Then backgroundImage = CStr(.backgroundImage)
             backgroundPositionX = CStr(.backgroundPositionX)
             backgroundPositionY = CStr(.backgroundPositionY)
             backgroundRepeat = CStr(.backgroundRepeat)
@@ -254,14 +254,14 @@ Public Class CssFriend
             color = CStr(.color)
             cursor = CStr(.cursor)
             display = CStr(.display)
-            If Not .filter Is Nothing = True Then filter = CStr(.filter)
-            If Not .fontFamily Is Nothing = True Then fontFamily = CStr(.fontFamily)
+            If Not .filter Is Nothing Then filter = CStr(.filter)
+            If Not .fontFamily Is Nothing Then fontFamily = CStr(.fontFamily)
             fontSize = CStr(.fontSize)
             fontStyle = CStr(.fontStyle)
             fontVariant = CStr(.fontVariant)
             fontWeight = CStr(.fontWeight)
-            If Not .height Is Nothing = True Then height = CStr(.height)
-            If Not .left Is Nothing = True Then left = CStr(.left)
+            If Not .height Is Nothing Then height = CStr(.height)
+            If Not .left Is Nothing Then left = CStr(.left)
             letterSpacing = CStr(.letterSpacing)
             lineHeight = CStr(.lineHeight)
             listStyle = CStr(.listStyle)
@@ -297,11 +297,11 @@ Public Class CssFriend
             textIndent = CStr(.textIndent)
             textTransform = CStr(.textTransform)
 
-            If Not .top Is Nothing = True Then top = CStr(.top)
+            If Not .top Is Nothing Then top = CStr(.top)
             verticalAlign = CStr(.verticalAlign)
             visibility = CStr(.visibility)
             whiteSpace = CStr(.whiteSpace)
-            If Not .width Is Nothing = True Then width = CStr(.width)
+            If Not .width Is Nothing Then width = CStr(.width)
             wordSpacing = CStr(.wordSpacing)
             ' A zIndex of 0 is not copied, and the previous value stays.
             If Not .zIndex = 0 Then zIndex = CStr(.zIndex)
