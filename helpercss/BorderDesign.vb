@@ -18,16 +18,16 @@ Public Class BorderDesign
     ''' This starts as Nothing, and VB compares Nothing as equal to "", so with every input empty
     ''' the first tick draws nothing.
     ''' </summary>
-    Private _tempcolo As String = Nothing
+    Private _snapshot As String = Nothing
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim tempcss As String = ""
-        Dim Templatest As String = _tempcolo
+        Dim previousSnapshot As String = _snapshot
         ' All twelve inputs are joined into one snapshot, so a change to any of them is noticed on
         ' the next tick.
-        _tempcolo = Scrollbarcolordropdown1.Text + Scrollbarcolordropdown2.Text + Scrollbarcolordropdown3.Text + Scrollbarcolordropdown4.Text + Tcmb.Text + Ttxt.Text + Lcmb.Text + Ltxt.Text + Rcmb.Text + Rtxt.Text + Bcmb.Text + Btxt.Text
+        _snapshot = Scrollbarcolordropdown1.Text + Scrollbarcolordropdown2.Text + Scrollbarcolordropdown3.Text + Scrollbarcolordropdown4.Text + Tcmb.Text + Ttxt.Text + Lcmb.Text + Ltxt.Text + Rcmb.Text + Rtxt.Text + Bcmb.Text + Btxt.Text
         ' The preview is rebuilt only when the snapshot differs from the last tick's, so an idle
         ' panel does not reload the browser every second.
-        If _tempcolo <> Templatest Then
+        If _snapshot <> previousSnapshot Then
             tempcss = "<html><head>" + vbCrLf
             tempcss += "<style type=""text/css"">" + vbCrLf
             tempcss += "body { " + vbCrLf

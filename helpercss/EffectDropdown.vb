@@ -8,7 +8,7 @@ Public Class EffectDropdown
     ''' Holds the filter string computed on the previous tick. It stays Nothing until the first
     ''' tick, and the tick uses it only to detect a change.
     ''' </summary>
-    Private _tempcolo As String
+    Private _lastFilter As String
 
     ''' <summary>
     ''' editorService may be Nothing, for example when the control is created without a property
@@ -33,20 +33,20 @@ Public Class EffectDropdown
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
         Dim text As String = ""
-        Dim tempcolor As String
+        Dim previousFilter As String
 
         ' Keep the previous value before overwriting it. The comparison below needs both the old
         ' and the new string.
-        tempcolor = _tempcolo
-        _tempcolo = GetFilter()
+        previousFilter = _lastFilter
+        _lastFilter = GetFilter()
 
         ' The sample page is rebuilt only when the filter string differs from the last tick. VB
         ' string comparison treats Nothing and "" as equal, so a filter that is still Nothing or
         ' empty never writes a page.
-        If _tempcolo <> tempcolor Then
+        If _lastFilter <> previousFilter Then
             ' The filter string is placed inside a double-quoted style attribute, so it must not
             ' contain a double quote of its own.
-            text = "<html><body scroll=yes ><br><br><br><br><div style="" Filter:" & [_tempcolo] & ";FONT-WEIGHT: bold; FONT-SIZE: 48px;Color:Blue;  position:absolute;top:20px;left:20px""><br>Zenledor Effect<br></div><br>" & vbCrLf
+            text = "<html><body scroll=yes ><br><br><br><br><div style="" Filter:" & _lastFilter & ";FONT-WEIGHT: bold; FONT-SIZE: 48px;Color:Blue;  position:absolute;top:20px;left:20px""><br>Zenledor Effect<br></div><br>" & vbCrLf
             text += "</body></html>" & vbCrLf
             ' Assigning DocumentText reloads the whole browser page. That is why it is skipped
             ' when nothing changed.
@@ -63,7 +63,7 @@ Public Class EffectDropdown
     Private Function GetFilter() As String
         Try
 
-            Dim effectstyles1 As String = Nothing
+            Dim filterText As String = Nothing
 
             Select _
                 Case Me.HtmlEffect1.PropertyGrid1.SelectedObject.GetType.Name
@@ -75,90 +75,90 @@ Public Class EffectDropdown
                     ' Each property is written as "Name = value," only when Len reports a non-zero
                     ' length. For example, with only Opacity set to 50 this yields "prefix(
                     ' Opacity = 50, )".
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & Replace("(" & IIf(Len(effectstyles.Style) > 0, "Style= " & effectstyles.Style & ", ", "") & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.FinishOpacity) > 0, " FinishOpacity = " & effectstyles.FinishOpacity & ",", "") & IIf(Len(effectstyles.FinishX) > 0, " FinishX = " & effectstyles.FinishX & ",", "") & IIf(Len(effectstyles.FinishY) > 0, " FinishY = " & effectstyles.FinishY & ",", "") & IIf(Len(effectstyles.Opacity) > 0, "  Opacity = " & effectstyles.Opacity & ",", "") & IIf(Len(effectstyles.StartX) > 0, "  StartX = " & effectstyles.StartX & ",", "") & IIf(Len(effectstyles.StartY) > 0, "  StartY = " & effectstyles.StartY, " ") & ")", ",,", ",")
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & Replace("(" & IIf(Len(effectstyles.Style) > 0, "Style= " & effectstyles.Style & ", ", "") & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.FinishOpacity) > 0, " FinishOpacity = " & effectstyles.FinishOpacity & ",", "") & IIf(Len(effectstyles.FinishX) > 0, " FinishX = " & effectstyles.FinishX & ",", "") & IIf(Len(effectstyles.FinishY) > 0, " FinishY = " & effectstyles.FinishY & ",", "") & IIf(Len(effectstyles.Opacity) > 0, "  Opacity = " & effectstyles.Opacity & ",", "") & IIf(Len(effectstyles.StartX) > 0, "  StartX = " & effectstyles.StartX & ",", "") & IIf(Len(effectstyles.StartY) > 0, "  StartY = " & effectstyles.StartY, " ") & ")", ",,", ",")
 
                 Case "BasicImageEffects"
                     Dim effectstyles As BasicImageEffects = Me.HtmlEffect1.PropertyGrid1.SelectedObject
                     ' If ComboBox1.Text has no mapping, geteffectfilter returns "" and the result
                     ' starts directly with "(".
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " GrayScale = " & effectstyles.GrayScale & ", Invert = " & effectstyles.Invert & ", Mask = " & effectstyles.Mask & " , Opacity = " & effectstyles.Opacity & " , MaskColor = " & effectstyles.MaskColor & " , Mirror = " & effectstyles.Mirror & " , Rotation = " & effectstyles.Rotation & " , XRay = " & effectstyles.XRay & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " GrayScale = " & effectstyles.GrayScale & ", Invert = " & effectstyles.Invert & ", Mask = " & effectstyles.Mask & " , Opacity = " & effectstyles.Opacity & " , MaskColor = " & effectstyles.MaskColor & " , Mirror = " & effectstyles.Mirror & " , Rotation = " & effectstyles.Rotation & " , XRay = " & effectstyles.XRay & " )"
 
                 Case "CrBlur"
                     Dim effectstyles As CrBlur = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " MakeShadow = " & effectstyles.MakeShadow & ", PixelRadius = " & effectstyles.PixelRadius & " , ShadowOpacity = " & effectstyles.ShadowOpacity & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " MakeShadow = " & effectstyles.MakeShadow & ", PixelRadius = " & effectstyles.PixelRadius & " , ShadowOpacity = " & effectstyles.ShadowOpacity & " )"
 
                 Case "DXTChroma"
                     Dim effectstyles As DXTChroma = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color, "") & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color, "") & " )"
 
                 Case "DXTComposite"
                     Dim effectstyles As DXTComposite = Me.HtmlEffect1.PropertyGrid1.SelectedObject
                     ' The DXTComposite member compositFunction is written under the filter
                     ' parameter name "Function".
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Function = " & effectstyles.compositFunction & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Function = " & effectstyles.compositFunction & " )"
 
 
                 Case "DXTDropShadow"
                     Dim effectstyles As DXTDropShadow = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color & ",", "") & "  OffX = " & effectstyles.OffX & ", OffY = " & effectstyles.OffY & " , Positive = " & effectstyles.Positive & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color & ",", "") & "  OffX = " & effectstyles.OffX & ", OffY = " & effectstyles.OffY & " , Positive = " & effectstyles.Positive & " )"
 
 
                 Case "CrEmboss"
                     Dim effectstyles As CrEmboss = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " Bias = " & effectstyles.Bias & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " Bias = " & effectstyles.Bias & " )"
 
                 Case "CrEngrave"
                     Dim effectstyles As CrEngrave = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " Bias = " & effectstyles.Bias & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & " Bias = " & effectstyles.Bias & " )"
 
                 Case "FlipH"
                     Dim effectstyles As FlipH = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & IIf(Len(effectstyles.Enabled) > 0, "( Enabled = " & effectstyles.Enabled & " )", "( )")
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & IIf(Len(effectstyles.Enabled) > 0, "( Enabled = " & effectstyles.Enabled & " )", "( )")
 
                 Case "FlipV"
                     Dim effectstyles As FlipV = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & IIf(Len(effectstyles.Enabled) > 0, "( Enabled = " & effectstyles.Enabled & " )", "( )")
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & IIf(Len(effectstyles.Enabled) > 0, "( Enabled = " & effectstyles.Enabled & " )", "( )")
 
                 Case "DXTGlow"
                     Dim effectstyles As DXTGlow = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Color = " & effectstyles.Color & " , Strength = " & effectstyles.Strength & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Color = " & effectstyles.Color & " , Strength = " & effectstyles.Strength & " )"
 
                 Case "DXTGradient"
                     Dim effectstyles As DXTGradient = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "EndColor = " & effectstyles.EndColor & " , EndColorStr = " & effectstyles.EndColorStr & " , GradientType = " & effectstyles.GradientType & " , StartColor = " & effectstyles.StartColor & " , StartColorStr = " & effectstyles.StartColorStr & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "EndColor = " & effectstyles.EndColor & " , EndColorStr = " & effectstyles.EndColorStr & " , GradientType = " & effectstyles.GradientType & " , StartColor = " & effectstyles.StartColor & " , StartColorStr = " & effectstyles.StartColorStr & " )"
 
                 Case "DXTMaskFilter"
                     Dim effectstyles As DXTMaskFilter = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color, "") & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "(" & IIf(Len(effectstyles.Enabled) > 0, "Enabled = " & effectstyles.Enabled & ",", "") & IIf(Len(effectstyles.Color) > 0, " Color = " & effectstyles.Color, "") & " )"
 
                 Case "DXTMatrix"
                     Dim effectstyles As DXTMatrix = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Dx  = " & effectstyles.Dx & " , Dy = " & effectstyles.Dy & " , FilterType = " & effectstyles.FilterType & " , M11 = " & effectstyles.M11 & " , M12 = " & effectstyles.M12 & " , M21 = " & effectstyles.M21 & " , M22 = " & effectstyles.M22 & " , SizingMethod = " & effectstyles.SizingMethod & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Dx  = " & effectstyles.Dx & " , Dy = " & effectstyles.Dy & " , FilterType = " & effectstyles.FilterType & " , M11 = " & effectstyles.M11 & " , M12 = " & effectstyles.M12 & " , M21 = " & effectstyles.M21 & " , M22 = " & effectstyles.M22 & " , SizingMethod = " & effectstyles.SizingMethod & " )"
 
                 Case "DXTMotionBlur"
                     Dim effectstyles As DXTMotionBlur = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Add  = " & effectstyles.Add & " , Direction = " & effectstyles.Direction & " , Strength = " & effectstyles.Strength & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Add  = " & effectstyles.Add & " , Direction = " & effectstyles.Direction & " , Strength = " & effectstyles.Strength & " )"
 
                 Case "DXTShadow"
                     Dim effectstyles As DXTShadow = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Color  = " & effectstyles.Color & " , Direction = " & effectstyles.Direction & " , Strength = " & effectstyles.Strength & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Color  = " & effectstyles.Color & " , Direction = " & effectstyles.Direction & " , Strength = " & effectstyles.Strength & " )"
 
                 Case "DXTWave"
                     Dim effectstyles As DXTWave = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Add  = " & effectstyles.Add & " , Freq = " & effectstyles.Freq & " , Strength = " & effectstyles.Strength & " , LightStrength = " & effectstyles.LightStrength & " , Phase = " & effectstyles.Phase & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Enabled = " & effectstyles.Enabled & " , Add  = " & effectstyles.Add & " , Freq = " & effectstyles.Freq & " , Strength = " & effectstyles.Strength & " , LightStrength = " & effectstyles.LightStrength & " , Phase = " & effectstyles.Phase & " )"
 
                 Case "DispAdditive"
                     Dim effectstyles As DispAdditive = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Alpha = " & effectstyles.Alpha & " , BitmapSeed  = " & effectstyles.BitmapSeed & " , ColorKey = " & effectstyles.ColorKey & " , GenerateSeed = " & effectstyles.GenerateSeed & " , Harmonics = " & effectstyles.Harmonics & " , MaskMode = " & effectstyles.MaskMode & " , NoiseOffset = " & effectstyles.NoiseOffset & " , NoiseScale = " & effectstyles.NoiseScale & " , ScaleT = " & effectstyles.ScaleT & " , ScaleX = " & effectstyles.ScaleX & " , ScaleY = " & effectstyles.ScaleY & " , TimeX = " & effectstyles.TimeX & " , TimeY = " & effectstyles.TimeY & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Alpha = " & effectstyles.Alpha & " , BitmapSeed  = " & effectstyles.BitmapSeed & " , ColorKey = " & effectstyles.ColorKey & " , GenerateSeed = " & effectstyles.GenerateSeed & " , Harmonics = " & effectstyles.Harmonics & " , MaskMode = " & effectstyles.MaskMode & " , NoiseOffset = " & effectstyles.NoiseOffset & " , NoiseScale = " & effectstyles.NoiseScale & " , ScaleT = " & effectstyles.ScaleT & " , ScaleX = " & effectstyles.ScaleX & " , ScaleY = " & effectstyles.ScaleY & " , TimeX = " & effectstyles.TimeX & " , TimeY = " & effectstyles.TimeY & " )"
 
                 Case "DMGArtEffects"
                     Dim effectstyles As DMGArtEffects = Me.HtmlEffect1.PropertyGrid1.SelectedObject
-                    effectstyles1 = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Control1Value = " & effectstyles.Control1Value & " , Control2Value  = " & effectstyles.Control2Value & " , Control3Value = " & effectstyles.Control3Value & " , Control4Value = " & effectstyles.Control4Value & " , Control5Value = " & effectstyles.Control5Value & " , Control6Value = " & effectstyles.Control6Value & " , Control7Value = " & effectstyles.Control7Value & " , Control8Value = " & effectstyles.Control8Value & " , Duration = " & effectstyles.Duration & " , EffectID = " & effectstyles.EffectID & " , RGBBackColor = " & effectstyles.RGBBackColor & " , RGBExtraColor = " & effectstyles.RGBExtraColor & " , RGBForeColor = " & effectstyles.RGBForeColor & " , TextureURL = " & effectstyles.TextureURL & " , Transparency = " & effectstyles.Transparency & " )"
+                    filterText = geteffectfilter(Me.HtmlEffect1.ComboBox1.Text) & "( " & "Control1Value = " & effectstyles.Control1Value & " , Control2Value  = " & effectstyles.Control2Value & " , Control3Value = " & effectstyles.Control3Value & " , Control4Value = " & effectstyles.Control4Value & " , Control5Value = " & effectstyles.Control5Value & " , Control6Value = " & effectstyles.Control6Value & " , Control7Value = " & effectstyles.Control7Value & " , Control8Value = " & effectstyles.Control8Value & " , Duration = " & effectstyles.Duration & " , EffectID = " & effectstyles.EffectID & " , RGBBackColor = " & effectstyles.RGBBackColor & " , RGBExtraColor = " & effectstyles.RGBExtraColor & " , RGBForeColor = " & effectstyles.RGBForeColor & " , TextureURL = " & effectstyles.TextureURL & " , Transparency = " & effectstyles.Transparency & " )"
 
             End Select
 
             ' Still Nothing when the type name matched no case.
-            Return effectstyles1
+            Return filterText
 
         Catch Ex As Exception
             ' Any exception returns Nothing, including the one raised when PropertyGrid1 has no

@@ -3,7 +3,7 @@ Imports System.Windows.Forms.Design
 Public Class Scrollbarcolors
 
 	Private _editorService As IWindowsFormsEditorService = Nothing
-	Private _tempcolo As String = Nothing
+	Private _snapshot As String = Nothing
 
 	Public Sub New(ByVal editorService As IWindowsFormsEditorService)
 
@@ -78,17 +78,17 @@ Public Class Scrollbarcolors
 	''' </summary>
 	Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-		Dim tempcolo As String = ""
+		Dim previousSnapshot As String = ""
 		Dim st As String = ""
 
 		' Keep the previous snapshot before overwriting it; the comparison below needs both.
-		tempcolo = _tempcolo
-		_tempcolo = Scrollbarcolordropdown1.Text & Scrollbarcolordropdown2.Text & Scrollbarcolordropdown3.Text & Scrollbarcolordropdown4.Text & Scrollbarcolordropdown5.Text & Scrollbarcolordropdown6.Text & Scrollbarcolordropdown7.Text & Scrollbarcolordropdown8.Text
+		previousSnapshot = _snapshot
+		_snapshot = Scrollbarcolordropdown1.Text & Scrollbarcolordropdown2.Text & Scrollbarcolordropdown3.Text & Scrollbarcolordropdown4.Text & Scrollbarcolordropdown5.Text & Scrollbarcolordropdown6.Text & Scrollbarcolordropdown7.Text & Scrollbarcolordropdown8.Text
 
 
 		' Reloads only when the joined texts of all eight dropdowns differ from the last tick, so
 		' an unchanged page is not redrawn every second.
-		If Not _tempcolo = tempcolo Then
+		If Not _snapshot = previousSnapshot Then
 			'-----initialise the page with scrollbars
 			st = "<html><body scroll=yes >" & _
 			"<br><br><br><br>" & _
