@@ -20,12 +20,11 @@ Partial Public Class HtmlFilters
         ' into "progid:DXImageTransform.Microsoft.Fade(duration=2" and "".
         Dim words As String() = Value.Split(")"c)
         Dim f As String = Nothing
-        Dim mewp() As String = Nothing
+        Dim pieces() As String = Nothing
         ' Every piece is checked and the last recognised name wins, so with several known effects
         ' f holds the one written last.
         For i As Integer = 0 To UBound(words)
-            Dim p() As String = Nothing
-            p = Split(words(i), "(")
+            Dim p() As String = Split(words(i), "(")
             ' Checkfilter receives the text before the first "(", with any progid prefix and
             ' leading spaces still in place.
             If Checkfilter(p(0)) Then
@@ -34,12 +33,12 @@ Partial Public Class HtmlFilters
             End If
         Next
 
-        mewp = Strings.Filter(words, f)
+        pieces = Strings.Filter(words, f)
 
         ' Split removed the ")" from every piece, so it is put back to rebuild one whole
         ' declaration. Only the first piece containing f is used, even when f was taken from a
         ' later piece.
-        If Not mewp Is Nothing Then Value = mewp(0) + ")"
+        If Not pieces Is Nothing Then Value = pieces(0) + ")"
 
         If ret Then
             Dim tmp As String = Value
@@ -64,18 +63,16 @@ Partial Public Class HtmlFilters
                     ' has length 16 and "(" at index 4, giving Mid(Value, 6, 10) = "duration=2".
                     tmp = Mid(Value, Value.IndexOf("(") + 2, llen - (Value.IndexOf("(") + 2))
                     Dim arr() As String = tmp.Replace(" =", "=").Replace("= ", "=").Split(",")
-                    Dim d() As String = arr(0).Split("=")
-                    Dim k As Object = d(0)
-                    ' If no grid item is selected, reading pp.Instance throws and the empty Catch
+                    ' If no grid item is selected, reading context.Instance throws and the empty Catch
                     ' ends the method, so no further effects are listed either.
-                    Dim pp As System.ComponentModel.ITypeDescriptorContext = CType(Me.PropertyGrid1.SelectedGridItem, System.ComponentModel.ITypeDescriptorContext)
+                    Dim context As System.ComponentModel.ITypeDescriptorContext = CType(Me.PropertyGrid1.SelectedGridItem, System.ComponentModel.ITypeDescriptorContext)
                     ' The branch follows the type name of the instance behind the grid's selected
                     ' item, not the name parsed above. Names compare case-sensitively, and a type
                     ' not listed here leaves the grid unchanged.
-                    Select Case pp.Instance.GetType.Name
+                    Select Case context.Instance.GetType.Name
                         Case "Barn"
                             Dim object1 As Barn = Nothing
-                            object1 = CType(pp.Instance, Barn)
+                            object1 = CType(context.Instance, Barn)
                             ' Keys are compared trimmed and lower-cased, and values are assigned
                             ' with the spaces around "=" removed. Unknown keys are skipped, and a
                             ' repeated key keeps its last value. A piece with no "=" makes p(1)
@@ -97,7 +94,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "CheckerBoard"
                             Dim object1 As CheckerBoard = Nothing
-                            object1 = CType(pp.Instance, CheckerBoard)
+                            object1 = CType(context.Instance, CheckerBoard)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -114,7 +111,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "BlendTrans"
                             Dim object1 As BlendTrans = Nothing
-                            object1 = CType(pp.Instance, BlendTrans)
+                            object1 = CType(context.Instance, BlendTrans)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -125,7 +122,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Blinds"
                             Dim object1 As Blinds = Nothing
-                            object1 = CType(pp.Instance, Blinds)
+                            object1 = CType(context.Instance, Blinds)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -140,7 +137,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Fade"
                             Dim object1 As Fade = Nothing
-                            object1 = CType(pp.Instance, Fade)
+                            object1 = CType(context.Instance, Fade)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -158,7 +155,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "GradientWipe"
                             Dim object1 As GradientWipe = Nothing
-                            object1 = CType(pp.Instance, GradientWipe)
+                            object1 = CType(context.Instance, GradientWipe)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -173,7 +170,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Gridsize"
                             Dim object1 As Gridsize = Nothing
-                            object1 = CType(pp.Instance, Gridsize)
+                            object1 = CType(context.Instance, Gridsize)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -188,7 +185,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Inset"
                             Dim object1 As Inset = Nothing
-                            object1 = CType(pp.Instance, Inset)
+                            object1 = CType(context.Instance, Inset)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -200,7 +197,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Iris"
                             Dim object1 As Iris = Nothing
-                            object1 = CType(pp.Instance, Iris)
+                            object1 = CType(context.Instance, Iris)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -215,7 +212,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Pixelate"
                             Dim object1 As Pixelate = Nothing
-                            object1 = CType(pp.Instance, Pixelate)
+                            object1 = CType(context.Instance, Pixelate)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -228,7 +225,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "RadialWipe"
                             Dim object1 As RadialWipe = Nothing
-                            object1 = CType(pp.Instance, RadialWipe)
+                            object1 = CType(context.Instance, RadialWipe)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -241,7 +238,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "RandomBars"
                             Dim object1 As RandomBars = Nothing
-                            object1 = CType(pp.Instance, RandomBars)
+                            object1 = CType(context.Instance, RandomBars)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -254,7 +251,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Randomdissolve"
                             Dim object1 As Randomdissolve = Nothing
-                            object1 = CType(pp.Instance, Randomdissolve)
+                            object1 = CType(context.Instance, Randomdissolve)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -267,7 +264,7 @@ Partial Public Class HtmlFilters
 
                         Case "RevealTrans"
                             Dim object1 As RevealTrans = Nothing
-                            object1 = CType(pp.Instance, RevealTrans)
+                            object1 = CType(context.Instance, RevealTrans)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -280,7 +277,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Slide"
                             Dim object1 As Slide = Nothing
-                            object1 = CType(pp.Instance, Slide)
+                            object1 = CType(context.Instance, Slide)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -295,7 +292,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Spiral"
                             Dim object1 As Spiral = Nothing
-                            object1 = CType(pp.Instance, Spiral)
+                            object1 = CType(context.Instance, Spiral)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -311,7 +308,7 @@ Partial Public Class HtmlFilters
 
                         Case "Stretch"
                             Dim object1 As Stretch = Nothing
-                            object1 = CType(pp.Instance, Stretch)
+                            object1 = CType(context.Instance, Stretch)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -324,7 +321,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Strips"
                             Dim object1 As Strips = Nothing
-                            object1 = CType(pp.Instance, Strips)
+                            object1 = CType(context.Instance, Strips)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -337,7 +334,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Wheel"
                             Dim object1 As Wheel = Nothing
-                            object1 = CType(pp.Instance, Wheel)
+                            object1 = CType(context.Instance, Wheel)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -350,7 +347,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Wipe"
                             Dim object1 As Wipe = Nothing
-                            object1 = CType(pp.Instance, Wipe)
+                            object1 = CType(context.Instance, Wipe)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -367,7 +364,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Zigzag"
                             Dim object1 As Zigzag = Nothing
-                            object1 = CType(pp.Instance, Zigzag)
+                            object1 = CType(context.Instance, Zigzag)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -382,7 +379,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "MetaCreation"
                             Dim object1 As MetaCreation = Nothing
-                            object1 = CType(pp.Instance, MetaCreation)
+                            object1 = CType(context.Instance, MetaCreation)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -395,7 +392,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "Corel"
                             Dim object1 As Corel = Nothing
-                            object1 = CType(pp.Instance, Corel)
+                            object1 = CType(context.Instance, Corel)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -408,7 +405,7 @@ Partial Public Class HtmlFilters
                             Me.PropertyGrid1.SelectedObject = object1
                         Case "CorelPanZoom"
                             Dim object1 As CorelPanZoom = Nothing
-                            object1 = CType(pp.Instance, CorelPanZoom)
+                            object1 = CType(context.Instance, CorelPanZoom)
                             For j As Integer = 0 To UBound(arr)
                                 Dim p() As String = arr(j).Split("=")
                                 Select Case Trim(LCase(p(0)))
@@ -439,15 +436,14 @@ Partial Public Class HtmlFilters
 
                 End If
                 If Len(f) > 0 Then
-                    mewp = Nothing
                     ' With False, Filter keeps the pieces that do not contain f, which are the
                     ' further effects. They are passed on without their closing ")".
-                    mewp = Strings.Filter(words, f, False)
+                    pieces = Strings.Filter(words, f, False)
                     ' The split always leaves one piece after the final ")", which is empty when
                     ' the text ends there, so a single effect gives a length of 1 here. Example:
                     ' "A(x) B(y)" splits into "A(x", " B(y" and "". Dropping the pieces that
                     ' contain A leaves two, so B is listed.
-                    If mewp.Length > 1 Then Addeffects(mewp)
+                    If pieces.Length > 1 Then Addeffects(pieces)
                 End If
             Catch ex As Exception
 
