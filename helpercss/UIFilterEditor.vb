@@ -27,16 +27,16 @@ Friend Class UIFilterEditor
             obj = DirectCast(context.Instance, CssFriend)
         End If
         Dim EditorService As IWindowsFormsEditorService = DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), IWindowsFormsEditorService)
-        Dim myShExampleTrip As New HtmlFilterDown(EditorService)
-        With myShExampleTrip
+        Dim filterDown As New HtmlFilterDown(EditorService)
+        With filterDown
             .HtmlFilters1.Filter = obj.filter
 
         End With
 
         ' DropDownControl blocks until the drop-down closes, then the filter is written back
         ' whether or not it changed.
-        EditorService.DropDownControl(myShExampleTrip)
-        With myShExampleTrip
+        EditorService.DropDownControl(filterDown)
+        With filterDown
 
             obj.filter = .HtmlFilters1.Filter
         End With

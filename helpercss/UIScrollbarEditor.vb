@@ -30,8 +30,8 @@ Public Class UIScrollbarEditor
 			obj = DirectCast(context.Instance, CssFriend)
 		End If
 
-		Dim myShExampleTrip As New Scrollbarcolors(EditorService)
-		With myShExampleTrip
+		Dim scrollbarColors As New Scrollbarcolors(EditorService)
+		With scrollbarColors
 			.Scrollbarcolordropdown1.Text = obj.scrollbar3dLightColor
 			.Scrollbarcolordropdown2.Text = obj.scrollbarArrowColor
 			.Scrollbarcolordropdown3.Text = obj.scrollbarBaseColor
@@ -45,8 +45,8 @@ Public Class UIScrollbarEditor
 
 		' DropDownControl blocks until the drop-down closes, so the reads below see the user's
 		' edits.
-		EditorService.DropDownControl(myShExampleTrip)
-		With myShExampleTrip
+		EditorService.DropDownControl(scrollbarColors)
+		With scrollbarColors
 
 			' All eight colours are written back, changed or not. Dropdowns 1 to 8 must match the
 			' order used when loading.

@@ -192,9 +192,9 @@ Class Effectfilter
                 obj = DirectCast(context.Instance, Effectfilter)
             End If
 
-            Dim svs As IWindowsFormsEditorService = DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), IWindowsFormsEditorService)
-            Dim slc As New EffectDropdown(svs)
-            With slc
+            Dim editorService As IWindowsFormsEditorService = DirectCast(provider.GetService(GetType(IWindowsFormsEditorService)), IWindowsFormsEditorService)
+            Dim effectDropdown As New EffectDropdown(editorService)
+            With effectDropdown
                 .HtmlEffect1.ComboBox1.Text = obj.Effect
                 .Timer1.Enabled = True
                 If obj.EffectObject IsNot Nothing Then
@@ -203,8 +203,8 @@ Class Effectfilter
             End With
             ' DropDownControl blocks until the dropdown closes, so the reads below see the user's
             ' final choice.
-            svs.DropDownControl(slc)
-            With slc
+            editorService.DropDownControl(effectDropdown)
+            With effectDropdown
                 obj.Effect = .HtmlEffect1.ComboBox1.Text
                 If .HtmlEffect1.PropertyGrid1.SelectedObject IsNot Nothing Then
                     ' A cleared grid keeps the previous effect object rather than setting it to

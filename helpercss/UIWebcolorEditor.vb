@@ -58,9 +58,8 @@ Public Class UIWebcolorEditor
 			e.Graphics.DrawRectangle(Drawing.Pens.Black, box)
 		End Using
 
-		Dim myc As Drawing.Color = c
 		' Example: Color.Orange (255, 165, 0) gives "#FFA500".
-		Dim strColor As String = String.Format("#{0}{1}{2}", myc.R.ToString("x2"), myc.G.ToString("x2"), myc.B.ToString("x2")).ToUpper()
+		Dim strColor As String = String.Format("#{0}{1}{2}", c.R.ToString("x2"), c.G.ToString("x2"), c.B.ToString("x2")).ToUpper()
 
 		e.Graphics.DrawString(strColor, lb.Font, Drawing.Brushes.Black, e.Bounds.X + (boxWidth + 6), e.Bounds.Y)
 
